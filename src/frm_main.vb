@@ -148,7 +148,7 @@ Public Class frm_main
             End
         End If
         For Each Datei As String In FileNames
-            NamesOnly.Add(Mid(Datei, InStrRev(Datei, "\") + 1, Len(Datei) - InStrRev(Datei, "\") - 4))
+            NamesOnly.Add(IO.Path.GetFileNameWithoutExtension(Datei))
         Next
         If NamesOnly.Count = 0 Then
             FileName = Ü(39)

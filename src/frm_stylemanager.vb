@@ -124,17 +124,17 @@ Public Class frm_stylemanager
         'Style-Grid initialisieren
         grd_details.Rows.Clear()
         Dim row(0 To 1) As String
-        row(0) = md_language.langstring(48) 'titel
+        row(0) = md_language.Ü(48) 'titel
         grd_details.Rows.Add(row)
         row(0) = "Author:"
         grd_details.Rows.Add(row)
-        row(0) = md_language.langstring(49) 'info / anleitung
+        row(0) = md_language.Ü(49) 'info / anleitung
         grd_details.Rows.Add(row)
         row(0) = "Genre:"
         grd_details.Rows.Add(row)
         row(0) = "Tempo:"
         grd_details.Rows.Add(row)
-        row(0) = md_language.langstring(50) 'instrumente
+        row(0) = md_language.Ü(50) 'instrumente
         grd_details.Rows.Add(row)
 
         'Index von hauptfenster-cbo übernehmen (also den aktuell gewählten Style)
@@ -144,19 +144,19 @@ Public Class frm_stylemanager
     Private Sub cbo_styles_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbo_styles.SelectedIndexChanged
         grd_details.Rows.Clear()
         Dim row(0 To 1) As String
-        row(0) = md_language.langstring(48) : row(1) = cbo_styles.SelectedItem
+        row(0) = md_language.Ü(48) : row(1) = cbo_styles.SelectedItem
         grd_details.Rows.Add(row)
         ' Styles is indexed by the combo position, which holds because Load fills the combo in
         ' Styles order.
         row(0) = "Author:" : row(1) = frm_main.Styles(cbo_styles.SelectedIndex).Author
         grd_details.Rows.Add(row)
-        row(0) = md_language.langstring(49) : row(1) = frm_main.Styles(cbo_styles.SelectedIndex).Description
+        row(0) = md_language.Ü(49) : row(1) = frm_main.Styles(cbo_styles.SelectedIndex).Description
         grd_details.Rows.Add(row)
         row(0) = "Genre:" : row(1) = frm_main.Styles(cbo_styles.SelectedIndex).Genre
         grd_details.Rows.Add(row)
         row(0) = "Tempo:" : row(1) = frm_main.Styles(cbo_styles.SelectedIndex).RecommandedTempo
         grd_details.Rows.Add(row)
-        row(0) = md_language.langstring(50) : row(1) = ""
+        row(0) = md_language.Ü(50) : row(1) = ""
         For Each inst In frm_main.Styles(cbo_styles.SelectedIndex).Instruments
             row(1) += inst.Name + vbCr
         Next
@@ -166,7 +166,7 @@ Public Class frm_stylemanager
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' -1 means no style is selected.
         If cbo_styles.SelectedIndex = -1 Then
-            MsgBox(md_language.langstring(51), MsgBoxStyle.Information) : Exit Sub
+            MsgBox(md_language.Ü(51), MsgBoxStyle.Information) : Exit Sub
         End If
         frm_main.SaveChanges = True
         frm_main.cbo_styles.SelectedIndex = cbo_styles.SelectedIndex
