@@ -1,0 +1,64 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Starts IxbeRa once, as its Sub Main does (My.Application.Run), on a UI thread of its own, and
+''' runs test code on that thread, where the program's default form instances live. A timer on that
+''' thread answers modal dialogs: message boxes are recorded and answered with Answer, any other
+''' dialog is handed to OnDialog.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Public OnDialog As Action(Of Form)
+    Public ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "ixbera-tests")
+    Private main As Form
+
+    Public ReadOnly Property App As IxbeRa.frm_main
+        Get
+            Return IxbeRa.My.MyProject.Forms.frm_main
+        End Get
+    End Property
+
+    Public Sub Start(ByVal args() As String)
+        Dim shown As New ManualResetEvent(False)
+        Dim thread As New Thread(
+            Sub()
+                Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                AddHandler watcher.Tick, AddressOf AnswerDialogs
+                main = App
+                AddHandler main.Shown, Sub() shown.Set()
+                IxbeRa.My.MyProject.Application.Run(args)
+            End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.IsBackground = True
+        thread.Start()
+        If Not shown.WaitOne(60000) Then Throw New TimeoutException("The main window did not open.")
+    End Sub
+
+    Public Sub Run(ByVal action As Action)
+        Messages.Clear()
+        Answer = DialogResult.OK
+        main.Invoke(action)
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse Not f.Modal Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = Answer
+            ElseIf OnDialog IsNot Nothing Then
+                Dim handler As Action(Of Form) = OnDialog
+                OnDialog = Nothing
+                handler(f)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A private member of the program, called as its event handlers call it.</summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Function
+End Module
