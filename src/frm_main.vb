@@ -1665,7 +1665,7 @@ Fehler:
         'Clear loop range
         frm_clear_time_range.Text = Ü(59)
         frm_clear_time_range.Label1.Text = Ü(60)
-        frm_clear_time_range.Label2.Text = Ü(51) 'To
+        frm_clear_time_range.Label2.Text = Ü(61) 'To
         frm_clear_time_range.Label3.Text = Ü(56)
         frm_clear_time_range.Button1.Text = Ü(57)
         frm_clear_time_range.Button2.Text = Ü(58)

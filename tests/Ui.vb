@@ -52,10 +52,33 @@ Public Module Ui
             ElseIf OnDialog IsNot Nothing Then
                 Dim handler As Action(Of Form) = OnDialog
                 OnDialog = Nothing
-                handler(f)
+                ' Run after this tick, so that the timer answers the handler's own message boxes.
+                f.BeginInvoke(handler, f)
             End If
         Next
     End Sub
+
+    ''' <summary>New arrangement (toolbar New) with one bar per chord text; bar 1 plays Style A.</summary>
+    Public Sub NewArrangement(ParamArray chords() As String)
+        App.SaveChanges = False
+        CallPrivate(App, "NeuToolStripButton_Click", Nothing, EventArgs.Empty)
+        App.txt_bars.Text = chords.Length.ToString
+        App.UpdateBars()
+        App.TaktFelder(0).lbl_substyle.Text = "Style A"
+        For i As Integer = 0 To chords.Length - 1
+            App.TaktFelder(i).txt_chord.Text = chords(i)
+        Next
+        App.SaveChanges = False
+    End Sub
+
+    ''' <summary>Clicks the entry of a bar's menu that has this caption.</summary>
+    Public Sub MenuClick(ByVal bar As Integer, ByVal caption As String)
+        CallPrivate(App.TaktFelder(bar - 1), "Stylemenuclick", New ToolStripMenuItem(caption), EventArgs.Empty)
+    End Sub
+
+    Public Function Chords() As String()
+        Return App.TaktFelder.Select(Function(t) t.txt_chord.Text).ToArray()
+    End Function
 
     ''' <summary>A private member of the program, called as its event handlers call it.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
