@@ -43,19 +43,27 @@ Public Module Ui
         main.Invoke(action)
     End Sub
 
+    Private ReadOnly busy As New HashSet(Of Form)
+
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal Then Continue For
-            If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                f.DialogResult = Answer
-            ElseIf OnDialog IsNot Nothing Then
-                Dim handler As Action(Of Form) = OnDialog
-                OnDialog = Nothing
-                ' Run after this tick, so that the timer answers the handler's own message boxes.
-                f.BeginInvoke(handler, f)
-            End If
-        Next
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso o.Modal AndAlso Not busy.Contains(o))
+        If f Is Nothing Then Return
+        If f.GetType().Name = "MessageBoxForm" Then
+            Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+            f.DialogResult = Answer
+        ElseIf OnDialog IsNot Nothing Then
+            Dim handler As Action(Of Form) = OnDialog
+            OnDialog = Nothing
+            busy.Add(f)
+            ' Run after this tick, so that the timer answers the dialogs that the handler opens.
+            f.BeginInvoke(Sub()
+                              Try
+                                  handler(f)
+                              Finally
+                                  busy.Remove(f)
+                              End Try
+                          End Sub)
+        End If
     End Sub
 
     ''' <summary>New arrangement (toolbar New) with one bar per chord text; bar 1 plays Style A.</summary>
