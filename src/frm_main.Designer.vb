@@ -583,7 +583,6 @@ Partial Class frm_main
         Me.btn_es.Name = "btn_es"
         Me.btn_es.Size = New System.Drawing.Size(117, 22)
         Me.btn_es.Text = "Español"
-        Me.btn_es.Visible = False
         '
         'btn_fr
         '
@@ -592,7 +591,6 @@ Partial Class frm_main
         Me.btn_fr.Name = "btn_fr"
         Me.btn_fr.Size = New System.Drawing.Size(117, 22)
         Me.btn_fr.Text = "Français"
-        Me.btn_fr.Visible = False
         '
         'SaveFileDialog1
         '

@@ -1583,16 +1583,16 @@ Fehler:
         ElseIf LangID = "fr" Then
             btn_lang.Image = My.Resources.fr
             btn_us.Checked = False
-            btn_de.Checked = True
-            btn_fr.Checked = False
+            btn_de.Checked = False
+            btn_fr.Checked = True
             btn_es.Checked = False
             AktuelleSprache = 3
         ElseIf LangID = "es" Then
             btn_lang.Image = My.Resources.es
             btn_us.Checked = False
-            btn_de.Checked = True
+            btn_de.Checked = False
             btn_fr.Checked = False
-            btn_es.Checked = False
+            btn_es.Checked = True
             AktuelleSprache = 2
         End If
         Try

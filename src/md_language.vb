@@ -1,5 +1,5 @@
 ''' <summary>
-''' Maps numeric phrase IDs to on-screen texts. An ID means the same phrase in all three language
+''' Maps numeric phrase IDs to on-screen texts. An ID means the same phrase in all four language
 ''' functions, so new texts need the same ID in each function.
 ''' </summary>
 Module md_language
@@ -11,14 +11,16 @@ Module md_language
         ' The $ suffix makes a a String. It starts empty so that an unknown language code still
         ' returns "" rather than Nothing.
         Dim a$ = ""
-        ' Language codes are 0 for German, 1 for English and 2 for Spanish. Any other value
-        ' matches no branch and the function returns an empty text.
+        ' Language codes are 0 for German, 1 for English, 2 for Spanish and 3 for French. Any other
+        ' value matches no branch and the function returns an empty text.
         If frm_main.AktuelleSprache = 0 Then
             a = GERMAN(WortID)
         ElseIf frm_main.AktuelleSprache = 1 Then
             a = ENGLISH(WortID)
         ElseIf frm_main.AktuelleSprache = 2 Then
             a = SPANISH(WortID)
+        ElseIf frm_main.AktuelleSprache = 3 Then
+            a = FRENCH(WortID)
         End If
         Return a
     End Function
@@ -201,8 +203,8 @@ Module md_language
 
 
     ''' <summary>
-    ''' Returns the English text for ID, or an empty text when no case matches. This is the only one
-    ''' of the three functions with every ID from 0 to 129.
+    ''' Returns the English text for ID, or an empty text when no case matches. ENGLISH, SPANISH and
+    ''' FRENCH have every ID from 0 to 129.
     ''' </summary>
     Public Function ENGLISH(ByVal ID As Integer) As String
         Dim DateiName As String = ""
@@ -300,8 +302,7 @@ Module md_language
             Case 85 : DateiName = "Info: The arrangement you are going to open uses a style which is not installed on this computer. Please select a new style for this arrangement or install the corresponding style."
             Case 86 : DateiName = "Error: The selected substyle is not available in the selected style. Please re-select  another substyle at bar no. "
 
-            ' Entries 87 to 89 exist only in ENGLISH. GERMAN and SPANISH return an empty text for
-            ' these IDs.
+            ' GERMAN has no entries 87 to 89 and returns an empty text for these IDs.
             Case 87 : DateiName = "Please enter the serial number you have recieved (incl. hyphens):"
             Case 88 : DateiName = "The serial number you entered is not correct. Please check your input."
             Case 89 : DateiName = "Thank you. Now you can use IxbeRa 2"
@@ -358,8 +359,7 @@ Module md_language
         Return DateiName
     End Function
     ''' <summary>
-    ''' Returns the Spanish text for ID, or an empty text when no case matches. This function has no
-    ''' cases for IDs 87 to 89 or for 111 to 129, so those come back empty in Spanish.
+    ''' Returns the Spanish text for ID, or an empty text when no case matches.
     ''' </summary>
     Public Function SPANISH(ByVal ID As Integer) As String
         Dim DateiName As String = ""
@@ -478,6 +478,179 @@ Module md_language
             Case 109 : DateiName = "Textfarbe Takt:"
             Case 110 : DateiName = "Textfarbe anderer Text:"
 
+            Case 87 : DateiName = "Por favor, introduzca el número de serie que ha recibido (con guiones):"
+            Case 88 : DateiName = "El número de serie introducido no es correcto. Por favor, compruebe su entrada."
+            Case 89 : DateiName = "Gracias. Ahora puede usar IxbeRa 2"
+
+            Case 111 : DateiName = "Info: Hay una nueva actualización de IxbeRa disponible (v 2."
+            Case 112 : DateiName = "). ¿Desea descargarla e instalarla ahora?"
+            Case 113 : DateiName = "Configuración"
+            Case 114 : DateiName = "Error: El substyle del primer compás no se puede eliminar."
+            Case 115 : DateiName = "Error: Por favor, introduzca números de compás correctos."
+            Case 116 : DateiName = "Error: El compás (métrica) del primer compás no se puede eliminar."
+            Case 117 : DateiName = "Error: Antes de un marcador de posición debe haber al menos un acorde en el mismo compás. Compás nº "
+            Case 118 : DateiName = "Info: En la versión de demostración solo se reproducen/imprimen los primeros seis compases."
+            Case 119 : DateiName = "Error: Por favor, introduzca al menos un acorde."
+
+            Case 120 : DateiName = "Eliminar compás"
+            Case 121 : DateiName = "Eliminar área de compases..."
+            Case 122 : DateiName = "Agregar compás(es) antes..."
+            Case 123 : DateiName = "Agregar compás(es) después..."
+            Case 124 : DateiName = "Error: Este compás no se puede eliminar."
+
+            Case 125 : DateiName = "Por favor, seleccione el área de compases que desea eliminar."
+            Case 126 : DateiName = "Eliminar todos los compases desde el compás"
+            Case 127 : DateiName = "Número de compases que desea agregar:"
+            Case 128 : DateiName = "Error: El número máximo de compases de un arreglo es 1000."
+            Case 129 : DateiName = "Error: Por favor, introduzca un número correcto."
+        End Select
+        Return DateiName
+    End Function
+    ''' <summary>
+    ''' Returns the French text for ID, or an empty text when no case matches.
+    ''' </summary>
+    Public Function FRENCH(ByVal ID As Integer) As String
+        Dim DateiName As String = ""
+        Select Case ID
+            Case 0 : DateiName = "Nouveau"
+            Case 1 : DateiName = "Ouvrir"
+            Case 2 : DateiName = "Enregistrer"
+            Case 3 : DateiName = "Enregistrer sous"
+            Case 4 : DateiName = "Lecture"
+            Case 5 : DateiName = "Arrêt"
+            Case 6 : DateiName = "Exporter MIDI"
+            Case 7 : DateiName = "Aide"
+            Case 8 : DateiName = "Info"
+            Case 9 : DateiName = "Site web"
+            Case 10 : DateiName = "Infos de l'arrangement"
+            Case 11 : DateiName = "Titre :"
+            Case 12 : DateiName = "Décompte d'une mesure"
+            Case 13 : DateiName = "Swing"
+            Case 14 : DateiName = "Tempo :"
+            Case 15 : DateiName = "Mesures :"
+            Case 16 : DateiName = "Style :"
+            Case 17 : DateiName = "Ouvrir le Stylemanager"
+            Case 18 : DateiName = "Ordre / Reprises"
+            Case 19 : DateiName = "Ajouter"
+            Case 20 : DateiName = "Retirer"
+            Case 21 : DateiName = "Vider"
+            Case 22 : DateiName = "De"
+            Case 23 : DateiName = "à"
+            Case 24 : DateiName = "Fois :"
+            Case 25 : DateiName = "Styles disponibles :"
+            Case 26 : DateiName = "Erreur : Aucun style IxbeRa n'est disponible. Veuillez réinstaller IxbeRa."
+            Case 27 : DateiName = "Voulez-vous enregistrer les modifications ?"
+            Case 28 : DateiName = "Erreur : Veuillez saisir un nombre de mesures correct."
+            Case 29 : DateiName = "Erreur : Vous devez choisir un substyle pour la première mesure. Cliquez pour cela sur le petit rectangle en haut à droite de la mesure 1 et choisissez un substyle, p. ex. 'Style A'"
+            Case 30 : DateiName = "Erreur : Vous n'avez pas encore saisi d'ordre / de reprise."
+            Case 31 : DateiName = "Erreur : Veuillez saisir un nom d'accord (mesure : "
+            Case 32 : DateiName = "Erreur : L'accord suivant est inconnu : "
+            Case 33 : DateiName = "mesure"
+            Case 34 : DateiName = "Erreur : La mesure "
+            Case 35 : DateiName = " doit être divisée par 1, 2, 4 ou 8."
+            Case 36 : DateiName = " doit être divisée par 1, 2, 3 ou 6."
+            Case 37 : DateiName = "Erreur : Veuillez vérifier vos reprises ("
+            Case 38 : DateiName = "Voulez-vous enregistrer les modifications ?"
+            Case 39 : DateiName = "Aucun style n'est utilisé dans cet arrangement."
+            Case 40 : DateiName = " / Fois : "
+            Case 41 : DateiName = "Styles disponibles"
+            Case 42 : DateiName = "Instruments"
+            Case 43 : DateiName = "Fermer"
+            Case 44 : DateiName = "Utiliser le style"
+            Case 45 : DateiName = "Enregistrer"
+            Case 46 : DateiName = "Instrument par défaut"
+            Case 47 : DateiName = "Instrument choisi"
+            Case 48 : DateiName = "Nom du style :"
+            Case 49 : DateiName = "Description :"
+            Case 50 : DateiName = "Instruments :"
+            Case 51 : DateiName = "Vous n'avez pas encore choisi de style. Veuillez d'abord choisir le style de votre arrangement."
+            Case 52 : DateiName = "Rechercher des mises à jour"
+            Case 53 : DateiName = "Effacer les substyles d'une plage..."
+            Case 54 : DateiName = "Veuillez choisir la plage de mesures dont les substyles doivent être effacés."
+            Case 55 : DateiName = "Effacer les substyles de la mesure "
+            Case 56 : DateiName = "à la mesure"
+            Case 57 : DateiName = "OK"
+            Case 58 : DateiName = "Annuler"
+            Case 59 : DateiName = "Effacer les métriques d'une plage..."
+            Case 60 : DateiName = "Veuillez choisir la plage de mesures dont la métrique doit être effacée."
+            Case 61 : DateiName = "Effacer la métrique de la mesure"
+            Case 62 : DateiName = "Effacer le substyle"
+            Case 63 : DateiName = "Effacer les substyles d'une plage..."
+            Case 64 : DateiName = "Choisir la métrique"
+            Case 65 : DateiName = "Effacer la métrique"
+            Case 66 : DateiName = "Effacer les métriques d'une plage..."
+            Case 67 : DateiName = "Erreur : Ce style ne peut pas être utilisé pour cet arrangement. La métrique de la mesure nº "
+            Case 68 : DateiName = " n'est pas prise en charge par le style choisi. Veuillez changer la métrique de la ou des mesures concernées ou choisir un autre style. L'arrangement sera joué jusqu'à cette mesure."
+
+            Case 69 : DateiName = "Les accords saisis sont en :"
+            Case 70 : DateiName = "Instruments les plus courants :"
+            ' Same 21 '*'-separated keys in the same fifths order as the German and English entries.
+            Case 71 : DateiName = "Fab*Dob*Solb*Réb*Lab*Mib*Sib*Fa*Do (son réel)*Sol*Ré*La*Mi*Si*Fa#*Do#*Sol#*Ré#*La#*Mi#*Si#"
+            Case 72 : DateiName = "Piano, guitare, basse, cordes, flûte, trombone, trompette en ut, hautbois"
+            Case 73 : DateiName = "Clarinette en sib, sax ténor, sax soprano, trompette en sib"
+            Case 74 : DateiName = "Sax alto, sax baryton, clarinette alto, tuba en mib"
+            Case 75 : DateiName = "Cor, cor anglais"
+            Case 76 : DateiName = "Transposer"
+            Case 77 : DateiName = "Afficher les accords en :"
+            Case 78 : DateiName = "Jouer les accords en :"
+            Case 79 : DateiName = "Réglages d'entrée"
+            Case 80 : DateiName = "Réglages de sortie"
+            Case 81 : DateiName = "Erreur : L'accord suivant ne peut pas être transposé : "
+            Case 82 : DateiName = " (mesure nº "
+            Case 83 : DateiName = ") Veuillez vérifier que l'accord saisi est correct et que sa transposition n'a pas trop d'altérations."
+            Case 84 : DateiName = "Erreur : L'accord suivant ne peut pas être transposé pour la lecture : "
+            Case 85 : DateiName = "Info : L'arrangement que vous ouvrez utilise un style qui n'est pas installé sur cet ordinateur. Veuillez choisir un autre style pour cet arrangement ou installer ce style."
+            Case 86 : DateiName = "Erreur : Le substyle choisi n'existe pas dans le style choisi. Veuillez choisir un autre substyle à la mesure nº "
+
+            Case 87 : DateiName = "Veuillez saisir le numéro de série que vous avez reçu (avec les tirets) :"
+            Case 88 : DateiName = "Le numéro de série saisi n'est pas correct. Veuillez vérifier votre saisie."
+            Case 89 : DateiName = "Merci. Vous pouvez maintenant utiliser IxbeRa 2"
+
+            Case 90 : DateiName = "Compositeur :"
+            Case 91 : DateiName = "Arrangeur :"
+            Case 92 : DateiName = "Instrument :"
+            Case 93 : DateiName = "Copyright :"
+            Case 94 : DateiName = "Laissez simplement vides les champs ci-dessus que vous ne voulez pas imprimer."
+            Case 95 : DateiName = "Mesures par ligne : "
+            Case 96 : DateiName = "Imprimer le titre"
+            Case 97 : DateiName = "Imprimer la liste des reprises"
+            Case 98 : DateiName = "Imprimer les numéros de mesure"
+            Case 99 : DateiName = "Imprimer le tempo"
+            Case 100 : DateiName = "Imprimer les numéros de page"
+            Case 101 : DateiName = "Imprimer"
+            Case 102 : DateiName = "Aperçu"
+            Case 103 : DateiName = "Fermer"
+            Case 104 : DateiName = "Page "
+            Case 105 : DateiName = "De la mesure "
+            Case 106 : DateiName = " à "
+            Case 107 : DateiName = ". Fois : "
+
+            Case 108 : DateiName = "Fond des mesures :"
+            Case 109 : DateiName = "Texte des mesures :"
+            Case 110 : DateiName = "Autre texte :"
+
+            Case 111 : DateiName = "Info : Une nouvelle mise à jour d'IxbeRa est disponible (v 2."
+            Case 112 : DateiName = "). Voulez-vous la télécharger et l'installer maintenant ?"
+            Case 113 : DateiName = "Réglages"
+
+            Case 114 : DateiName = "Erreur : Le substyle de la première mesure ne peut pas être effacé."
+            Case 115 : DateiName = "Erreur : Veuillez saisir des numéros de mesure corrects."
+            Case 116 : DateiName = "Erreur : La métrique de la première mesure ne peut pas être effacée."
+            Case 117 : DateiName = "Erreur : Il doit y avoir au moins un accord avant un signe de répétition dans la même mesure. Mesure nº "
+            Case 118 : DateiName = "Info : Dans la version de démonstration, seules les six premières mesures sont jouées/imprimées."
+            Case 119 : DateiName = "Erreur : Veuillez saisir au moins un accord."
+
+            Case 120 : DateiName = "Supprimer la mesure"
+            Case 121 : DateiName = "Supprimer une plage de mesures..."
+            Case 122 : DateiName = "Insérer des mesures avant..."
+            Case 123 : DateiName = "Insérer des mesures après..."
+            Case 124 : DateiName = "Erreur : Cette mesure ne peut pas être supprimée."
+
+            Case 125 : DateiName = "Veuillez choisir la plage des mesures à supprimer."
+            Case 126 : DateiName = "Supprimer toutes les mesures de la mesure"
+            Case 127 : DateiName = "Nombre de mesures à insérer :"
+            Case 128 : DateiName = "Erreur : Un arrangement compte au plus 1000 mesures."
+            Case 129 : DateiName = "Erreur : Veuillez saisir un nombre correct."
         End Select
         Return DateiName
     End Function

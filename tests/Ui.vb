@@ -79,9 +79,14 @@ Public Module Ui
         App.SaveChanges = False
     End Sub
 
-    ''' <summary>Clicks the entry of a bar's menu that has this caption.</summary>
+    ''' <summary>Opens a bar's menu (its small button) and clicks the entry with this caption.</summary>
     Public Sub MenuClick(ByVal bar As Integer, ByVal caption As String)
-        CallPrivate(App.TaktFelder(bar - 1), "Stylemenuclick", New ToolStripMenuItem(caption), EventArgs.Empty)
+        Dim field As IxbeRa.ctl_eingabefeld = App.TaktFelder(bar - 1)
+        CallPrivate(field, "Button1_MouseUp", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim items = field.ctx_menü.Items.OfType(Of ToolStripMenuItem).ToList()
+        items.AddRange(items.SelectMany(Function(i) i.DropDownItems.OfType(Of ToolStripMenuItem)).ToList())
+        field.ctx_menü.Close()
+        items.Single(Function(i) i.Text = caption).PerformClick()
     End Sub
 
     Public Function Chords() As String()
