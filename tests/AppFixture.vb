@@ -13,13 +13,13 @@ End Class
 Public Class AppFixture
     Public ReadOnly Arrangement As String = Path.Combine(Work, "start.b2pa")
     Public LanguageAsked As Boolean
-    Public CaptionAtStart, LangAtStart As String
+    Public CaptionAtStart, LangAtStart, Loaded As String
 
     Public Sub New()
         Registry.CurrentUser.DeleteSubKeyTree("Software\IxbeRa_2", False)
         Directory.CreateDirectory(Work)
         File.WriteAllLines(Arrangement, {"Start|False|True|100|4|basic", "1 - 2 / Times: 2", "#",
-            "C Am|4/4|Style A", "%||", "F|3/4|Style B", "G7||", "*", "-3/-3/2", "0|Drums|100", "40|Bass|70", "5|Piano|90"})
+            "C Am|4/4|Style A", "G7||", "F|3/4|Style B", "C||", "*", "-3/-3/2", "0|Drums|100", "40|Bass|70", "5|Piano|90"})
         OnDialog = Sub(f)
                        LanguageAsked = TypeOf f Is IxbeRa.frm_language
                        DirectCast(f, IxbeRa.frm_language).rdb_de.Checked = True
@@ -28,6 +28,7 @@ Public Class AppFixture
         Start({Arrangement})
         Run(Sub()
                 CaptionAtStart = App.btn_new.Text
+                Loaded = Describe()
                 LangAtStart = Registry.CurrentUser.OpenSubKey("Software\IxbeRa_2").GetValue("lang").ToString
                 App.Set_Language("us")
             End Sub)

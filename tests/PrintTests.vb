@@ -29,7 +29,7 @@ Public Class PrintTests
                         Print.PrintDocument1.PrintController = controller
                         Print.lbl_color.BackColor = BarColour
                         Print.lbl_bartext.BackColor = BarColour
-                        OnDialog = Sub(f) f.DialogResult = DialogResult.OK
+                        OnDialog = AddressOf Accept
                         Print.Button1.PerformClick()
                     End Sub)
         Return controller.GetPreviewPageInfo().Select(Function(p) New Bitmap(p.Image)).ToArray()
@@ -115,7 +115,7 @@ Public Class PrintTests
                                                f.Close()
                                            End Sub
                                 Print.Button3.PerformClick()
-                                OnDialog = Sub(f) f.DialogResult = DialogResult.OK
+                                OnDialog = AddressOf Accept
                                 Print.Button1.PerformClick()
                             End Sub)
             End Sub)

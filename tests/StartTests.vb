@@ -15,36 +15,39 @@ Public Class StartTests
         Assert.Equal("Neu", fixture.CaptionAtStart)
         Assert.Equal("de", fixture.LangAtStart)
         Run(Sub()
-                Assert.Equal({"basic"}, App.cbo_styles.Items.Cast(Of String))
-                Assert.Equal({"Drums", "Bass", "Piano"}, App.Styles(0).Instruments.Select(Function(i) i.Name))
-                Assert.Equal("1", App.lbl_anzahlstyles.Text)
+                Assert.Equal({"basic", "duo"}, App.cbo_styles.Items.Cast(Of String).OrderBy(Function(n) n))
+                Assert.Equal({"Drums", "Bass", "Piano"}, App.Styles.Single(Function(st) st.Name = "basic").Instruments.Select(Function(i) i.Name))
+                Assert.Equal("2", App.lbl_anzahlstyles.Text)
             End Sub)
     End Sub
 
     <Fact>
-    Public Sub ExportWritesTheChordsOfTheStyleAsMidi()
-        Dim midi As String = Nothing
+    Public Sub TheCommandLineArgumentIsOpenedAtStart()
+        Assert.Equal("Start ; 100 ; False ; True ; basic ; C Am|Style A|4/4,G7||,F|Style B|3/4,C|| ; 1 - 2 / Times: 2 ; -3/-3/2 ; 0|Drums|100,40|Bass|70,5|Piano|90", fixture.Loaded)
+    End Sub
+
+    <Fact>
+    Public Sub SaveMidiWritesTheChordsOfTheStyle()
+        Dim midi, counted As MidiFile
         Run(Sub()
-                App.SaveChanges = False
-                CallPrivate(App, "NeuToolStripButton_Click", Nothing, EventArgs.Empty)
-                App.chk_precount.Checked = False
-                App.TaktFelder(0).lbl_substyle.Text = "Style A"
-                App.TaktFelder(0).txt_chord.Text = "C"
-                App.TaktFelder(1).txt_chord.Text = "F G7"
-                midi = CallPrivate(App, "PrePareMIDI", False)
+                NewArrangement("C", "F G7")
+                midi = ExportMidi()
+                App.chk_precount.Checked = True
+                MenuClick(1, "3/4")
+                counted = ExportMidi()
             End Sub)
-        Dim file As New MidiFile(midi, False)
-        Assert.Equal(3, file.Tracks)
-        Assert.Equal(160, file.DeltaTicksPerQuarterNote)
-        Dim notes = Function(track As Integer) file.Events(track).OfType(Of NoteOnEvent).Where(Function(n) n.Velocity > 0).Select(Function(n) (n.AbsoluteTime, n.NoteNumber)).ToList()
-        Assert.Equal(33, file.Events(1).OfType(Of PatchChangeEvent).Single().Patch)
-        Assert.Equal(0, file.Events(2).OfType(Of PatchChangeEvent).Single().Patch)
-        Assert.Empty(file.Events(0).OfType(Of PatchChangeEvent))
+        Assert.Equal(3, midi.Tracks)
+        Assert.Equal(160, midi.DeltaTicksPerQuarterNote)
+        Assert.Empty(midi.Events(0).OfType(Of PatchChangeEvent))
+        Assert.Equal(33, midi.Events(1).OfType(Of PatchChangeEvent).Single().Patch)
+        Assert.Equal(0, midi.Events(2).OfType(Of PatchChangeEvent).Single().Patch)
         ' Piano: C major for the whole first bar, then F and G7 on the half notes of the second.
-        Assert.Equal({(0L, 55), (0L, 60), (0L, 64), (640L, 57), (640L, 60), (640L, 65), (960L, 55), (960L, 59), (960L, 62), (960L, 65)},
-                     notes(2).OrderBy(Function(n) n.AbsoluteTime).ThenBy(Function(n) n.NoteNumber))
-        Assert.Equal({(0L, 36), (640L, 41), (960L, 43)}, notes(1))
-        Assert.True(notes(0).All(Function(n) file.Events(0).OfType(Of NoteOnEvent).First().Channel = 10))
-        Assert.Equal(8, notes(0).Where(Function(n) n.NoteNumber = 42).Count)
+        Assert.Equal({(0L, 55), (0L, 60), (0L, 64), (640L, 57), (640L, 60), (640L, 65), (960L, 55), (960L, 59), (960L, 62), (960L, 65)}, Notes(midi, 2))
+        Assert.Equal({(0L, 36), (640L, 41), (960L, 43)}, Notes(midi, 1))
+        Assert.True(midi.Events(0).OfType(Of NoteOnEvent).All(Function(n) n.Channel = 10))
+        Assert.Equal(8, Notes(midi, 0).Where(Function(n) n.Item2 = 42).Count)
+        ' The count-in follows the first bar's time: three side-stick clicks for 3/4.
+        Assert.Equal({0L, 160L, 320L}, Notes(counted, 0).Where(Function(n) n.Item2 = 37).Select(Function(n) n.Item1))
+        Assert.Equal(480L, Notes(counted, 2).First().Item1)
     End Sub
 End Class

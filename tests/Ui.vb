@@ -66,10 +66,12 @@ Public Module Ui
         End If
     End Sub
 
-    ''' <summary>New arrangement (toolbar New) with one bar per chord text; bar 1 plays Style A.</summary>
+    ''' <summary>New arrangement (toolbar New) with one bar per chord text, no count-in; bar 1 plays Style A.</summary>
     Public Sub NewArrangement(ParamArray chords() As String)
         App.SaveChanges = False
         CallPrivate(App, "NeuToolStripButton_Click", Nothing, EventArgs.Empty)
+        App.cbo_styles.SelectedItem = "basic"
+        App.chk_precount.Checked = False
         App.txt_bars.Text = chords.Length.ToString
         App.UpdateBars()
         App.TaktFelder(0).lbl_substyle.Text = "Style A"
@@ -92,6 +94,35 @@ Public Module Ui
     Public Function Chords() As String()
         Return App.TaktFelder.Select(Function(t) t.txt_chord.Text).ToArray()
     End Function
+
+    ''' <summary>The arrangement as the window shows it, in one line.</summary>
+    Public Function Describe() As String
+        Return String.Join(" ; ", App.txt_name.Text, App.txt_tempo.Text, App.chk_precount.Checked, App.chk_swing.Checked, App.cbo_styles.SelectedItem,
+            String.Join(",", App.TaktFelder.Select(Function(t) t.txt_chord.Text & "|" & t.lbl_substyle.Text & "|" & t.Taktart)),
+            String.Join(",", App.lst_repeats.Items.Cast(Of String)),
+            App.Transponieren.InputKey & "/" & App.Transponieren.OutputKey & "/" & App.Transponieren.PlaybackKey,
+            String.Join(",", App.InsRender.Select(Function(i) i.ID & "|" & i.Name & "|" & i.Volume)))
+    End Function
+
+    ''' <summary>Save MIDI from the toolbar, answering its file dialog with a file of the tests.</summary>
+    Public Function ExportMidi() As NAudio.Midi.MidiFile
+        Dim target As String = Path.Combine(Work, "export.mid")
+        If File.Exists(target) Then File.Delete(target)
+        App.SaveFileDialog2.FileName = target
+        OnDialog = AddressOf Accept
+        App.btn_savemidi.PerformClick()
+        Return New NAudio.Midi.MidiFile(target, False)
+    End Function
+
+    ''' <summary>(tick, note) of the sounding notes of a track.</summary>
+    Public Function Notes(ByVal midi As NAudio.Midi.MidiFile, ByVal track As Integer) As List(Of (Long, Integer))
+        Return midi.Events(track).OfType(Of NAudio.Midi.NoteOnEvent).Where(Function(n) n.Velocity > 0).Select(Function(n) (n.AbsoluteTime, n.NoteNumber)).OrderBy(Function(n) n).ToList()
+    End Function
+
+    ''' <summary>OK for a dialog: its accept button where it has one (file dialogs read their fields there).</summary>
+    Public Sub Accept(ByVal f As Form)
+        If f.AcceptButton Is Nothing Then f.DialogResult = DialogResult.OK Else f.AcceptButton.PerformClick()
+    End Sub
 
     ''' <summary>A private member of the program, called as its event handlers call it.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
