@@ -11,6 +11,8 @@ End Class
 ''' German picked in the language dialog. The tests then work in English.
 ''' </summary>
 Public Class AppFixture
+    Implements IDisposable
+
     Public ReadOnly Arrangement As String = Path.Combine(Work, "start.b2pa")
     Public LanguageAsked As Boolean
     Public CaptionAtStart, LangAtStart, Loaded As String
@@ -32,5 +34,14 @@ Public Class AppFixture
                 LangAtStart = Registry.CurrentUser.OpenSubKey("Software\IxbeRa_2").GetValue("lang").ToString
                 App.Set_Language("us")
             End Sub)
+    End Sub
+
+    ''' <summary>Closes the main window, which ends the program's UI thread.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub()
+                App.SaveChanges = False
+                App.Close()
+            End Sub)
+        Stopped.WaitOne(10000)
     End Sub
 End Class

@@ -14,6 +14,7 @@ Public Module Ui
     Public OnDialog As Action(Of Form)
     Public ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "ixbera-tests")
     Private main As Form
+    Public ReadOnly Stopped As New ManualResetEvent(False)
 
     Public ReadOnly Property App As IxbeRa.frm_main
         Get
@@ -30,6 +31,7 @@ Public Module Ui
                 main = App
                 AddHandler main.Shown, Sub() shown.Set()
                 IxbeRa.My.MyProject.Application.Run(args)
+                Stopped.Set()
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
         thread.IsBackground = True
