@@ -14,11 +14,11 @@ Public Class frm_addbars
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If Not IsNumeric(txt_anzahl.Text) OrElse Val(txt_anzahl.Text) < 1 OrElse Val(txt_anzahl.Text) <> Int(Val(txt_anzahl.Text)) Then
+        Dim Anzahl As Integer
+        If Not Integer.TryParse(txt_anzahl.Text, Anzahl) OrElse Anzahl < 1 Then
             MsgBox(Ü(129), MsgBoxStyle.Information)
             Exit Sub
         End If
-        Dim Anzahl As Integer = Val(txt_anzahl.Text)
         Dim Alt As Integer = frm_main.TaktFelder.Length
         If Alt + Anzahl > 1000 Then
             MsgBox(Ü(128), MsgBoxStyle.Information)

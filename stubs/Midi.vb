@@ -153,41 +153,44 @@ Namespace Toub.Sound.Midi
         Friend MustOverride Function ToNAudio(ByVal absoluteTime As Long) As NAudio.Midi.MidiEvent
     End Class
 
-    Public Class NoteOn
+    ''' <summary>A note message on a channel (0-15); the percussion forms use channel 9.</summary>
+    Public MustInherit Class NoteMessage
         Inherits MidiEvent
+        Private ReadOnly command As MidiCommandCode
         Private ReadOnly channel, note, velocity As Byte
 
-        Public Sub New(ByVal deltaTime As Long, ByVal channel As Byte, ByVal note As Byte, ByVal velocity As Byte)
+        Protected Sub New(ByVal command As MidiCommandCode, ByVal deltaTime As Long, ByVal channel As Byte, ByVal note As Byte, ByVal velocity As Byte)
             MyBase.New(deltaTime)
-            Me.channel = channel : Me.note = note : Me.velocity = velocity
-        End Sub
-
-        ''' <summary>A note on the General MIDI percussion channel (channel 9, counted from 0).</summary>
-        Public Sub New(ByVal deltaTime As Long, ByVal percussion As GeneralMidiPercussion, ByVal velocity As Byte)
-            Me.New(deltaTime, 9, percussion, velocity)
+            Me.command = command : Me.channel = channel : Me.note = note : Me.velocity = velocity
         End Sub
 
         Friend Overrides Function ToNAudio(ByVal absoluteTime As Long) As NAudio.Midi.MidiEvent
-            Return New NoteEvent(absoluteTime, channel + 1, MidiCommandCode.NoteOn, note, velocity)
+            Return New NoteEvent(absoluteTime, channel + 1, command, note, velocity)
         End Function
     End Class
 
-    Public Class NoteOff
-        Inherits MidiEvent
-        Private ReadOnly channel, note, velocity As Byte
+    Public Class NoteOn
+        Inherits NoteMessage
 
         Public Sub New(ByVal deltaTime As Long, ByVal channel As Byte, ByVal note As Byte, ByVal velocity As Byte)
-            MyBase.New(deltaTime)
-            Me.channel = channel : Me.note = note : Me.velocity = velocity
+            MyBase.New(MidiCommandCode.NoteOn, deltaTime, channel, note, velocity)
         End Sub
 
         Public Sub New(ByVal deltaTime As Long, ByVal percussion As GeneralMidiPercussion, ByVal velocity As Byte)
-            Me.New(deltaTime, 9, percussion, velocity)
+            MyBase.New(MidiCommandCode.NoteOn, deltaTime, 9, percussion, velocity)
+        End Sub
+    End Class
+
+    Public Class NoteOff
+        Inherits NoteMessage
+
+        Public Sub New(ByVal deltaTime As Long, ByVal channel As Byte, ByVal note As Byte, ByVal velocity As Byte)
+            MyBase.New(MidiCommandCode.NoteOff, deltaTime, channel, note, velocity)
         End Sub
 
-        Friend Overrides Function ToNAudio(ByVal absoluteTime As Long) As NAudio.Midi.MidiEvent
-            Return New NoteEvent(absoluteTime, channel + 1, MidiCommandCode.NoteOff, note, velocity)
-        End Function
+        Public Sub New(ByVal deltaTime As Long, ByVal percussion As GeneralMidiPercussion, ByVal velocity As Byte)
+            MyBase.New(MidiCommandCode.NoteOff, deltaTime, 9, percussion, velocity)
+        End Sub
     End Class
 
     Public Class ProgramChange
