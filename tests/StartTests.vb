@@ -18,6 +18,7 @@ Public Class StartTests
                 Assert.Equal({"basic", "duo"}, App.cbo_styles.Items.Cast(Of String).OrderBy(Function(n) n))
                 Assert.Equal({"Drums", "Bass", "Piano"}, App.Styles.Single(Function(st) st.Name = "basic").Instruments.Select(Function(i) i.Name))
                 Assert.Equal("2", App.lbl_anzahlstyles.Text)
+                Assert.Equal(App.TaktFelder, App.pnl_main.Controls.Cast(Of IxbeRa.ctl_eingabefeld))
             End Sub)
     End Sub
 
