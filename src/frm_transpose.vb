@@ -69,9 +69,9 @@ Public Class frm_transpose
                     ' Keys are passed as combo index minus 8, so index 8 gives 0 and index 0 (C)
                     ' gives -8; load adds the 8 back.
                     Chord = TransposeChord(Chords(k), cbo_source.SelectedIndex - 8, cbo_chords.SelectedIndex - 8) ' ttransponieren durchführen
-                    ' An empty result counts as untransposable. This pass exits before any bar is
-                    ' written, so a bad chord leaves every bar unchanged.
-                    If Chord = "" Then MsgBox(Ü(81) & Chords(k) & Ü(82) & (k + 1).ToString & Ü(83)) : Exit Sub
+                    ' An empty result for a chord counts as untransposable; an empty bar passes. This pass
+                    ' exits before any bar is written, so a bad chord leaves every bar unchanged.
+                    If Chord = "" And Chords(k) <> "" Then MsgBox(Ü(81) & Chords(k) & Ü(82) & (i + 1).ToString & Ü(83)) : Exit Sub
                 Next
             Next
 

@@ -169,20 +169,28 @@ Public Class MainWindowTests
     <Fact>
     Public Sub TransposeRewritesTheChordsAndThePlaybackKeyTheExport()
         Dim midi As MidiFile = Nothing
+        Dim transpose As Action(Of Form) = Sub(f)
+                                               Dim t As frm_transpose = DirectCast(f, frm_transpose)
+                                               t.cbo_source.SelectedIndex = 8
+                                               t.cbo_chords.SelectedIndex = 10
+                                               t.cbo_playback.SelectedIndex = 8
+                                               t.Button1.PerformClick()
+                                               If t.Visible Then t.Close()
+                                           End Sub
         Run(Sub()
-                NewArrangement("C", "G7")
-                OnDialog = Sub(f)
-                               Dim t As frm_transpose = DirectCast(f, frm_transpose)
-                               t.cbo_source.SelectedIndex = 8
-                               t.cbo_chords.SelectedIndex = 10
-                               t.cbo_playback.SelectedIndex = 8
-                               t.Button1.PerformClick()
-                           End Sub
+                NewArrangement("C", "G7", "", "")
+                OnDialog = transpose
                 App.btn_transpose.PerformClick()
-                ' Shown for an instrument in D, concert C is written Bb.
-                Assert.Equal({"Bb", "F7"}, Chords())
+                ' Shown for an instrument in D, concert C is written Bb; empty bars stay empty.
+                Assert.Equal({"Bb", "F7", "", ""}, Chords())
                 Assert.Equal("2/2/0", App.Transponieren.InputKey & "/" & App.Transponieren.OutputKey & "/" & App.Transponieren.PlaybackKey)
                 midi = ExportMidi()
+
+                App.TaktFelder(2).txt_chord.Text = "Hm"
+                OnDialog = transpose
+                App.btn_transpose.PerformClick()
+                Assert.Equal("Error: The following chord can not be transposed: Hm (bar no. 3)", Messages.Single().Split(")"c)(0) & ")")
+                Assert.Equal({"Bb", "F7", "Hm", ""}, Chords())
             End Sub)
         ' Played back in C, the first bar sounds as C major again.
         Assert.Equal({(0L, 36)}, Notes(midi, 1).Take(1))
