@@ -24,11 +24,16 @@ Public Class frm_print
 
             PrintDocument1.DocumentName = "IxbeRa LeadSheet"
 
+            ' The preview leaves its own controller on the shared document; printing sets the printer's.
+            PrintDocument1.PrintController = New Printing.StandardPrintController
             PrintDocument1.Print()
         End If
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' The page is drawn in hundredths of an inch. Mono's printer surface places text at the raw numbers as points
+        ' and ignores PageScale, so there a printed page is drawn in points scaled by 0.72.
+        If Not PrintDocument1.PrintController.IsPreview And Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ScaleTransform(0.72, 0.72)
         Dim kopfSchrift As New Font("Arial", 6)
         Dim schwarzerPinsel As Brush = Brushes.Black
         Dim Grafik As Graphics = e.Graphics

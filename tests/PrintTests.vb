@@ -22,17 +22,30 @@ Public Class PrintTests
         CallPrivate(App, "btn_print_Click", Nothing, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Print (the printer dialog answered with OK) into a preview controller.</summary>
+    ''' <summary>The pages that the preview dialog shows (Button3).</summary>
     Private Shared Function Pages() As Bitmap()
-        Dim controller As New PreviewPrintController
+        Dim shown As Bitmap() = Nothing
         InPrintForm(Sub()
-                        Print.PrintDocument1.PrintController = controller
                         Print.lbl_color.BackColor = BarColour
                         Print.lbl_bartext.BackColor = BarColour
-                        OnDialog = AddressOf Accept
-                        Print.Button1.PerformClick()
+                        OnDialog = Sub(f)
+                                       shown = Previewed(f)
+                                       f.Close()
+                                   End Sub
+                        Print.Button3.PerformClick()
                     End Sub)
-        Return controller.GetPreviewPageInfo().Select(Function(p) New Bitmap(p.Image)).ToArray()
+        Return shown
+    End Function
+
+    Private Shared Function Previewed(ByVal dialog As Form) As Bitmap()
+        Dim control As PrintPreviewControl = dialog.Controls.OfType(Of PrintPreviewControl).Single()
+        Dim pageInfos As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' The control prints its pages when it is first painted.
+        Dim until As Date = Now.AddSeconds(10)
+        Do While pageInfos.GetValue(control) Is Nothing AndAlso Now < until
+            Application.DoEvents()
+        Loop
+        Return DirectCast(pageInfos.GetValue(control), PreviewPageInfo()).Select(Function(p) New Bitmap(p.Image)).ToArray()
     End Function
 
     ''' <summary>Bars drawn: top-left corners of areas in the bar colour (their text is that colour too).</summary>
@@ -101,29 +114,55 @@ Public Class PrintTests
     End Sub
 
     <Fact>
-    Public Sub PreviewShowsAndPrintWritesAPdfFile()
+    Public Sub PreviewAndPrintInEitherOrderShowTheSheetAndWriteOnePdfWithItsTexts()
         Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
-        Dim before As Integer = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs).Length, 0)
-        Dim previewed As Boolean
+        Directory.CreateDirectory(pdfs)
+        Dim first As Integer = Directory.GetFiles(pdfs).Length
+        Dim shownBars As New List(Of Integer)
+        Dim printed As New List(Of String)
+        Dim preview As Action = Sub()
+                                    OnDialog = Sub(f)
+                                                   shownBars.Add(Bars(Previewed(f).Single()))
+                                                   f.Close()
+                                               End Sub
+                                    Print.Button3.PerformClick()
+                                End Sub
+        Dim printOut As Action = Sub()
+                                     Dim before As String() = Directory.GetFiles(pdfs)
+                                     OnDialog = AddressOf Accept
+                                     Print.Button1.PerformClick()
+                                     Dim until As Date = Now.AddSeconds(30)
+                                     Do While Directory.GetFiles(pdfs).Length = before.Length AndAlso Now < until
+                                         Threading.Thread.Sleep(250)
+                                     Loop
+                                     Threading.Thread.Sleep(2000)
+                                     For Each pdf As String In Directory.GetFiles(pdfs).Except(before)
+                                         Dim text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                         printed.Add(text.StandardOutput.ReadToEnd())
+                                     Next
+                                 End Sub
         Run(Sub()
-                NewArrangement("C", "G")
-                Print.PrintDocument1.PrintController = New StandardPrintController
+                NewArrangement("Cmaj7", "Dm7", "G7", "Am", "F#m7b5", "Bb", "E", "A")
+                App.txt_name.Text = "Song"
                 InPrintForm(Sub()
-                                OnDialog = Sub(f)
-                                               previewed = TypeOf f Is PrintPreviewDialog
-                                               f.Refresh()
-                                               f.Close()
-                                           End Sub
-                                Print.Button3.PerformClick()
-                                OnDialog = AddressOf Accept
-                                Print.Button1.PerformClick()
+                                Print.lbl_color.BackColor = BarColour
+                                Print.lbl_bartext.BackColor = BarColour
+                                Print.txt_composer.Text = "Smith"
+                                Print.txt_arranger.Text = "Jones"
+                                preview()
+                                printOut()
+                                printOut()
+                                preview()
                             End Sub)
             End Sub)
-        Assert.True(previewed)
-        Dim until As Date = Now.AddSeconds(30)
-        Do Until Directory.Exists(pdfs) AndAlso Directory.GetFiles(pdfs).Length > before OrElse Now > until
-            Threading.Thread.Sleep(250)
-        Loop
-        Assert.True(Directory.GetFiles(pdfs).Length > before, "No PDF file was printed.")
+        Threading.Thread.Sleep(3000)
+        Assert.Equal({6, 6}, shownBars)
+        Assert.Equal(2, printed.Count)
+        Assert.Equal(first + 2, Directory.GetFiles(pdfs).Length)
+        For Each text As String In printed
+            For Each word As String In {"SONG", "Cmaj7", "Dm7", "G7", "Am", "F#m7b5", "Bb", "Music by SMITH", "Arranged by JONES"}
+                Assert.Contains(word, text)
+            Next
+        Next
     End Sub
 End Class
