@@ -22,30 +22,33 @@ Public Class PrintTests
         CallPrivate(App, "btn_print_Click", Nothing, EventArgs.Empty)
     End Sub
 
-    ''' <summary>The pages that the preview dialog shows (Button3).</summary>
+    ''' <summary>The pages that the preview dialog shows (Button3), in the open print form.</summary>
+    Private Shared Function Preview() As Bitmap()
+        Dim shown As Bitmap() = Nothing
+        OnDialog = Sub(dialog)
+                       Dim control As PrintPreviewControl = dialog.Controls.OfType(Of PrintPreviewControl).Single()
+                       Dim pageInfos As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       ' The control prints its pages when it is first painted.
+                       Dim until As Date = Now.AddSeconds(10)
+                       Do While pageInfos.GetValue(control) Is Nothing AndAlso Now < until
+                           Application.DoEvents()
+                       Loop
+                       shown = DirectCast(pageInfos.GetValue(control), PreviewPageInfo()).Select(Function(p) New Bitmap(p.Image)).ToArray()
+                       dialog.Close()
+                   End Sub
+        Print.Button3.PerformClick()
+        Return shown
+    End Function
+
+    ''' <summary>Opens the print form with bars in the bar colour and returns the previewed pages.</summary>
     Private Shared Function Pages() As Bitmap()
         Dim shown As Bitmap() = Nothing
         InPrintForm(Sub()
                         Print.lbl_color.BackColor = BarColour
                         Print.lbl_bartext.BackColor = BarColour
-                        OnDialog = Sub(f)
-                                       shown = Previewed(f)
-                                       f.Close()
-                                   End Sub
-                        Print.Button3.PerformClick()
+                        shown = Preview()
                     End Sub)
         Return shown
-    End Function
-
-    Private Shared Function Previewed(ByVal dialog As Form) As Bitmap()
-        Dim control As PrintPreviewControl = dialog.Controls.OfType(Of PrintPreviewControl).Single()
-        Dim pageInfos As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        ' The control prints its pages when it is first painted.
-        Dim until As Date = Now.AddSeconds(10)
-        Do While pageInfos.GetValue(control) Is Nothing AndAlso Now < until
-            Application.DoEvents()
-        Loop
-        Return DirectCast(pageInfos.GetValue(control), PreviewPageInfo()).Select(Function(p) New Bitmap(p.Image)).ToArray()
     End Function
 
     ''' <summary>Bars drawn: top-left corners of areas in the bar colour (their text is that colour too).</summary>
@@ -120,13 +123,6 @@ Public Class PrintTests
         Dim first As Integer = Directory.GetFiles(pdfs).Length
         Dim shownBars As New List(Of Integer)
         Dim printed As New List(Of String)
-        Dim preview As Action = Sub()
-                                    OnDialog = Sub(f)
-                                                   shownBars.Add(Bars(Previewed(f).Single()))
-                                                   f.Close()
-                                               End Sub
-                                    Print.Button3.PerformClick()
-                                End Sub
         Dim printOut As Action = Sub()
                                      Dim before As String() = Directory.GetFiles(pdfs)
                                      OnDialog = AddressOf Accept
@@ -149,10 +145,10 @@ Public Class PrintTests
                                 Print.lbl_bartext.BackColor = BarColour
                                 Print.txt_composer.Text = "Smith"
                                 Print.txt_arranger.Text = "Jones"
-                                preview()
+                                shownBars.Add(Bars(Preview().Single()))
                                 printOut()
                                 printOut()
-                                preview()
+                                shownBars.Add(Bars(Preview().Single()))
                             End Sub)
             End Sub)
         Threading.Thread.Sleep(3000)
