@@ -217,8 +217,6 @@ Public Class ctl_eingabefeld
     ''' the type name, so that case leaves at the check below.
     ''' </summary>
     Private Sub Stylemenuclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click
-        My.Computer.Clipboard.SetText(sender.ToString)
-
         If sender.ToString.ToLower.Contains("ctl_eingabefeld") Then Exit Sub
 
         ' Menu items are told apart only by their caption, since a ToolStripItem's ToString

@@ -142,7 +142,7 @@ Public Class frm_main
 
         'Zuerst die Dateinamen einlesen - Anhand dieser wird das Array dimensioniert
         Dim NamesOnly As New Collection
-        FileNames = Directory.GetFiles(StylePath)
+        FileNames = Directory.GetFiles(StylePath, "*.b2p")
         If FileNames.Length = 0 Then
             MsgBox(Ü(26))
             End
@@ -244,22 +244,22 @@ Public Class frm_main
                     'Instrument \ Substyle \ Barstyle \ elsecondition - Für Notes auf der ebene von condition
                     Styles(i).Instruments(GetIns).SubStyles(GetBar).BarStyles(GetBarStyle).ElseCondition = Nothing
                 End If
-                If Inhalt = "end condition" Then
+                If Inhalt = "endcondition" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
-                If Inhalt = "end else condition" Then
+                If Inhalt = "endelsecondition" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
-                If Inhalt = "end barstyle" Then
+                If Inhalt = "endbarstyle" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
-                If Inhalt = "end substyle" Then
+                If Inhalt = "endsubstyle" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
-                If Inhalt = "end instrument" Then
+                If Inhalt = "endinstrument" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
-                If Inhalt = "end style" Then
+                If Inhalt = "endstyle" Then
                     StyleMode.Remove(StyleMode.Count)
                 End If
 
@@ -376,6 +376,8 @@ Fehler: 'Error occured - continue with the next statement
             Msg = MsgBox(Ü(27), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
             If Msg = MsgBoxResult.Yes Then
                 If Akt_Dateiname = "" Then Speichern_Unter() Else Speichern()
+                ' A save dialog that is cancelled keeps the window open, as Cancel does.
+                If SaveChanges Then e.Cancel = True : StartUpdate = False
             ElseIf Msg = MsgBoxResult.Cancel Then
                 e.Cancel = True
                 StartUpdate = False
@@ -688,7 +690,7 @@ Fehler: 'Error occured - continue with the next statement
                 For xa2 = 0 To InsRender.Length - 1
                     frm_stylemanager.tbr_volume(xa2).Value = InsRender(xa2).Volume
                 Next
-
+                SaveChanges = False
 
             End If
         End If
@@ -1237,6 +1239,7 @@ Fehler: 'Error occured - continue with the next statement
             Msg = MsgBox(Ü(38), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
             If Msg = MsgBoxResult.Yes Then
                 If Akt_Dateiname = "" Then Speichern_Unter() Else Speichern()
+                If SaveChanges Then Exit Sub
             ElseIf Msg = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
@@ -1339,6 +1342,7 @@ Fehler: 'Error occured - continue with the next statement
             For xa2 = 0 To InsRender.Length - 1
                 frm_stylemanager.tbr_volume(xa2).Value = InsRender(xa2).Volume
             Next
+            SaveChanges = False
         End If
         Exit Sub
 Fehler:
@@ -1425,6 +1429,7 @@ Fehler:
             Msg = MsgBox(Ü(38), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
             If Msg = MsgBoxResult.Yes Then
                 If Akt_Dateiname = "" Then Speichern_Unter() Else Speichern()
+                If SaveChanges Then Exit Sub
             ElseIf Msg = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
@@ -1466,6 +1471,7 @@ Fehler:
             Msg = MsgBox(Ü(38), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
             If Msg = MsgBoxResult.Yes Then
                 If Akt_Dateiname = "" Then Speichern_Unter() Else Speichern()
+                If SaveChanges Then Exit Sub
             ElseIf Msg = MsgBoxResult.Cancel Then
                 Exit Sub
             End If

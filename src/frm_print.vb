@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Printing draws one page per PrintPage call. These three fields carry the position from one page
-''' to the next, so they must be reset before each print or preview run.
+''' to the next, so BeginPrint resets them for each print or preview run, a print from the preview
+''' window included.
 ''' </summary>
 Public Class frm_print
     Dim AktuelleSeite As Integer
@@ -28,6 +29,12 @@ Public Class frm_print
             PrintDocument1.PrintController = New Printing.StandardPrintController
             PrintDocument1.Print()
         End If
+    End Sub
+
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        Wiederholung = False
+        AktuelleSeite = 0
+        BarPos = 0
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -169,7 +176,7 @@ Public Class frm_print
             s_sf3.Alignment = StringAlignment.Center
             s_sf3.LineAlignment = StringAlignment.Center
 
-            Grafik.DrawString(txt_copyright.Text.Trim, New Font("Arial", 8), New SolidBrush(lbl_othertext.BackColor), New Rectangle(e.MarginBounds.X, 1000, e.MarginBounds.Width, e.PageBounds.Height - 1000))
+            Grafik.DrawString(txt_copyright.Text.Trim, New Font("Arial", 8), New SolidBrush(lbl_othertext.BackColor), New Rectangle(e.MarginBounds.X, 1000, e.MarginBounds.Width, e.PageBounds.Height - 1000), s_sf3)
         End If
 
         ' UBound is the last index, so the loop includes it. In the demo, bars run 0 to 5 and no

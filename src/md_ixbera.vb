@@ -1011,10 +1011,11 @@ Module md_ixbera
             Next i_ran
         ElseIf InStr(Note.PlayMode, "playmode.lower") > 0 Then
             ' Mirrors playmode.higher: searching from octave 4 downward, each tone takes the first
-            ' pitch below lastnote.
+            ' pitch below lastnote. As in the modes above, a flat skips octave -5, where C flat has no pitch.
             For i_ran As Integer = 0 To Töne.Length - 1
                 Dim i_octave As Integer = 10 'Oktave
                 For i_octave = 4 To -5 Step -1
+                    If i_octave = -5 And Töne(i_ran).Vorzeichen = 2 Then Exit For
                     If Get_MIDI_Tonhöhe(i_octave, Töne(i_ran).TonNr, Töne(i_ran).Vorzeichen) < GetVar("lastnote") Then
                         Töne(i_ran).Oktave = i_octave
                         UpdateVar("lastnote", CStr(Get_MIDI_Tonhöhe(Töne(i_ran).Oktave, Töne(i_ran).TonNr, Töne(i_ran).Vorzeichen)))
@@ -1310,9 +1311,9 @@ Module md_ixbera
         Dim ErrorMessage As String = ""
 
 
-        ' Collects each distinct style name used by any note, lowercased. UsedStyles lives at
-        ' module level and is only added to here, so names from an earlier call in the same run
-        ' stay in it.
+        ' Collects each distinct style name used by any note, lowercased. UsedStyles starts empty
+        ' on every call, so only this arrangement's styles are needed and loaded.
+        UsedStyles = New Microsoft.VisualBasic.Collection
         For Each Instrument As ArrInstruments_Info In Arrangement.Instruments
             For Each Bar As ArrBars_Info In Instrument.Bars
                 For Each Note As ArrNote_Info In Bar.Notes
@@ -1443,22 +1444,22 @@ Module md_ixbera
 
                 End If
 
-                If AktInhalt = "end condition" Then
+                If AktInhalt = "endcondition" Then
                     Tags.Remove(Tags.Count)
                 End If
-                If AktInhalt = "end else condition" Then
+                If AktInhalt = "endelsecondition" Then
                     Tags.Remove(Tags.Count)
                 End If
-                If AktInhalt = "end barstyle" Then
+                If AktInhalt = "endbarstyle" Then
                     Tags.Remove(Tags.Count)
                 End If
-                If AktInhalt = "end substyle" Then
+                If AktInhalt = "endsubstyle" Then
                     Tags.Remove(Tags.Count)
                 End If
-                If AktInhalt = "end instrument" Then
+                If AktInhalt = "endinstrument" Then
                     Tags.Remove(Tags.Count)
                 End If
-                If AktInhalt = "end style" Then
+                If AktInhalt = "endstyle" Then
                     Tags.Remove(Tags.Count)
                 End If
 
@@ -1907,7 +1908,7 @@ Module md_ixbera
             Akkordtöne(2).TonNr = 5
             Akkordtöne(2).Vorzeichen = 2
             Akkordtöne(3).TonNr = 7
-            Akkordtöne(3).Vorzeichen = 2
+            Akkordtöne(3).Vorzeichen = 4
         ElseIf Akkord = "aug" Then
             ReDim Akkordtöne(2)
             Akkordtöne(0).TonNr = 1
