@@ -14,17 +14,17 @@ Public Class LanguageTests
                         Dim ticked = {App.btn_us, App.btn_de, App.btn_es, App.btn_fr}.Where(Function(f) f.Checked)
                         Assert.Equal({flag}, ticked)
                         seen.Add(String.Join("|", App.btn_new.Text, App.grp_repeats.Text, App.btn_settings.Text,
-                                             IxbeRa.My.MyProject.Forms.frm_delbars.Text,
+                                             IxbeRa.My.MyProject.Forms.frm_delbars.Text, IxbeRa.My.MyProject.Forms.frm_print.Button3.Text,
                                              Registry.CurrentUser.OpenSubKey("Software\IxbeRa_2").GetValue("lang")))
                     Next
                 Finally
                     App.Set_Language("us")
                 End Try
             End Sub)
-        Assert.Equal({"Neu|Reihenfolge / Wiederholungen|Einstellungen|Taktbereich löschen...|de",
-                      "Nuevo|Orden / Repeticiones|Configuración|Eliminar área de compases...|es",
-                      "Nouveau|Ordre / Reprises|Réglages|Supprimer une plage de mesures...|fr",
-                      "New|Repeat / Progressions|Settings|Delete bar range...|us"}, seen)
+        Assert.Equal({"Neu|Reihenfolge / Wiederholungen|Einstellungen|Taktbereich löschen...|Vorschau|de",
+                      "Nuevo|Orden / Repeticiones|Configuración|Eliminar área de compases...|Vista previa|es",
+                      "Nouveau|Ordre / Reprises|Réglages|Supprimer une plage de mesures...|Aperçu|fr",
+                      "New|Repeat / Progressions|Settings|Delete bar range...|Preview|us"}, seen)
     End Sub
 
     <Fact>

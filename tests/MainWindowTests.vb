@@ -46,7 +46,9 @@ Public Class MainWindowTests
     Public Sub ASubstyleColoursTheBarNumbersUntilTheNextOne()
         Run(Sub()
                 NewArrangement("C", "D", "E", "F")
+                Clipboard.SetText("copied")
                 MenuClick(3, "Style B")
+                Assert.Equal("copied", Clipboard.GetText())
                 Assert.Equal("Style B", App.TaktFelder(2).lbl_substyle.Text)
                 Assert.Equal({Color.Blue, Color.Blue, Color.Red, Color.Red}, BarColours())
                 MenuClick(3, "Clear Substyle")
@@ -291,8 +293,22 @@ Public Class MainWindowTests
     Public Sub ExitAndClosingAskToSaveTheChanges()
         Dim song As String = Path.Combine(Work, "closing.b2pa")
         If File.Exists(song) Then File.Delete(song)
+        Dim cancelSave As Action(Of Form) = Sub(f) f.CancelButton.PerformClick()
         Run(Sub()
+                ' Yes, then a cancelled save dialog, keeps the work: New leaves it, the window stays.
                 NewArrangement("C")
+                App.SaveChanges = True
+                Answer = DialogResult.Yes
+                OnDialog = cancelSave
+                App.btn_new.PerformClick()
+                Assert.Equal({"C"}, Chords())
+                OnDialog = cancelSave
+                Dim kept As New FormClosingEventArgs(CloseReason.UserClosing, False)
+                CallPrivate(App, "frm_main_FormClosing", App, kept)
+                Assert.True(kept.Cancel)
+                Assert.True(App.SaveChanges)
+                Messages.Clear()
+
                 App.SaveFileDialog1.FileName = song
                 OnDialog = AddressOf Accept
                 App.btn_saveas.PerformClick()

@@ -51,4 +51,33 @@ Public Class StartTests
         Assert.Equal({0L, 160L, 320L}, Notes(counted, 0).Where(Function(n) n.Item2 = 37).Select(Function(n) n.Item1))
         Assert.Equal(480L, Notes(counted, 2).First().Item1)
     End Sub
+
+    <Fact>
+    Public Sub TheExportSpellsTheChordTonesAndNeedsOnlyTheStylesInUse()
+        Dim diminished, lower, afterwards As MidiFile
+        Dim duo As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Styles", "duo.b2p")
+        Run(Sub()
+                NewArrangement("Cdim7")
+                diminished = ExportMidi()
+                ' duo plays a 3/4 bar in playmode.lower, which keeps Abm's C flat in octave 0.
+                App.cbo_styles.SelectedItem = "duo"
+                App.TaktFelder(0).lbl_substyle.Text = "Style A"
+                App.TaktFelder(0).txt_chord.Text = "Abm"
+                MenuClick(1, "3/4")
+                lower = ExportMidi()
+                ' A style that an earlier export used may leave the folder.
+                File.Move(duo, duo & ".away")
+                Try
+                    App.cbo_styles.SelectedItem = "basic"
+                    App.TaktFelder(0).lbl_substyle.Text = "Style A"
+                    afterwards = ExportMidi()
+                Finally
+                    File.Move(duo & ".away", duo)
+                End Try
+            End Sub)
+        ' C, E flat, G flat and B double flat (A).
+        Assert.Equal({0, 3, 6, 9}, Notes(diminished, 2).Select(Function(n) n.Item2 Mod 12).Distinct().OrderBy(Function(n) n))
+        Assert.Equal({(0L, 59), (0L, 63), (0L, 68)}, Notes(lower, 0))
+        Assert.Equal(3, afterwards.Tracks)
+    End Sub
 End Class
