@@ -1011,7 +1011,8 @@ Module md_ixbera
             Next i_ran
         ElseIf InStr(Note.PlayMode, "playmode.lower") > 0 Then
             ' Mirrors playmode.higher: searching from octave 4 downward, each tone takes the first
-            ' pitch below lastnote. As in the modes above, a flat skips octave -5, where C flat has no pitch.
+            ' pitch below lastnote. As in the modes above, a flat skips octave -5, where C flat has
+            ' no pitch.
             For i_ran As Integer = 0 To Töne.Length - 1
                 Dim i_octave As Integer = 10 'Oktave
                 For i_octave = 4 To -5 Step -1
