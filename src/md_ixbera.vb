@@ -314,7 +314,7 @@ Module md_ixbera
 
         Randomize()
 
-        Dim z As New Random
+        Dim rand As New Random
 
         Dim aktposition As Long
         Dim pos As Integer
@@ -465,9 +465,9 @@ Module md_ixbera
                             Dim BaseProbabilityRange(UsedBarStyles.Count) As Long
 
 
-                            For Á = 1 To UsedBarStyles.Count
-                                BaseProbabilityRange(Á) = BaseProbabilityRange(Á - 1) + CType(UsedBarStyles.Item(Á), BarStyle_Info).Probabilty
-                            Next Á
+                            For i_usedbarstyle = 1 To UsedBarStyles.Count
+                                BaseProbabilityRange(i_usedbarstyle) = BaseProbabilityRange(i_usedbarstyle - 1) + CType(UsedBarStyles.Item(i_usedbarstyle), BarStyle_Info).Probabilty
+                            Next i_usedbarstyle
 
 
                             ' Random.Next excludes its upper bound, so aktposition lies in
@@ -475,15 +475,15 @@ Module md_ixbera
                             ' values 1-10 pick the first style and 11-39 the second. A total of 0
                             ' makes Next(1, 0) throw ArgumentOutOfRangeException, and the total
                             ' must fit in an Integer.
-                            aktposition = z.Next(1, BaseProbabilityRange(UsedBarStyles.Count))
+                            aktposition = rand.Next(1, BaseProbabilityRange(UsedBarStyles.Count))
 
 
-                            For Á = 1 To UsedBarStyles.Count
-                                If aktposition > BaseProbabilityRange(Á - 1) And aktposition <= BaseProbabilityRange(Á) Then
-                                    pos = Á
+                            For i_usedbarstyle = 1 To UsedBarStyles.Count
+                                If aktposition > BaseProbabilityRange(i_usedbarstyle - 1) And aktposition <= BaseProbabilityRange(i_usedbarstyle) Then
+                                    pos = i_usedbarstyle
                                     Exit For
                                 End If
-                            Next Á
+                            Next i_usedbarstyle
 
                         Else
                             pos = 1
@@ -785,8 +785,6 @@ Module md_ixbera
 
         Dim isnoteoff As Boolean = False
         Dim isnoteon As Boolean = False
-
-        Dim schutz As Boolean = True
 
         Dim notebegin As Integer = 1
 
@@ -1127,8 +1125,6 @@ Module md_ixbera
 
         Dim Chord As String
         Dim Chord_Next As String
-        Dim UseChord As Boolean = True
-        Dim IgnoreNextChord As Boolean = True
         SixthMax(1) = i_bar
         SixthMax(2) = i_note
         SixthSum = GetSechzehntelDauer(Arrangement.Instruments(i_instrument).Bars(i_bar).ZählEinheit)
@@ -1136,40 +1132,40 @@ Module md_ixbera
 
         If i_note > 0 Or i_bar = Arrangement.Bars.Length - 1 Then
             If i_note < Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1 Then
-                For Á = i_note + 1 To Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1
+                For i_nextnote = i_note + 1 To Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1
                     Chord_Next = GetChordAtLocation(i_bar, SixthSum)
                     SixthSum += GetSechzehntelDauer(Arrangement.Instruments(i_instrument).Bars(i_bar).ZählEinheit)
 
                     Chord = GetChordAtLocation(i_bar, SixthSum)
 
-                    If Chord = Chord_Next And Arrangement.Instruments(i_instrument).Bars(i_bar).Notes(Á).BelongsToLastNote = True Then
+                    If Chord = Chord_Next And Arrangement.Instruments(i_instrument).Bars(i_bar).Notes(i_nextnote).BelongsToLastNote = True Then
 
                     Else
-                        SixthMax(2) = Á - 1
+                        SixthMax(2) = i_nextnote - 1
                         SixthSum -= GetSechzehntelDauer(Arrangement.Instruments(i_instrument).Bars(i_bar).ZählEinheit)
 
                         Exit For
                     End If
 
-                Next Á
+                Next i_nextnote
             End If
         ElseIf i_note = 0 Then
             If i_note < Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1 Then
-                For Á = i_note + 1 To Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1
+                For i_nextnote = i_note + 1 To Arrangement.Instruments(i_instrument).Bars(i_bar).Notes.Length - 1
                     Chord_Next = GetChordAtLocation(i_bar, SixthSum)
                     SixthSum += GetSechzehntelDauer(Arrangement.Instruments(i_instrument).Bars(i_bar).ZählEinheit)
 
                     Chord = GetChordAtLocation(i_bar, SixthSum)
 
-                    If Chord = Chord_Next And Arrangement.Instruments(i_instrument).Bars(i_bar).Notes(Á).BelongsToLastNote = True Then
+                    If Chord = Chord_Next And Arrangement.Instruments(i_instrument).Bars(i_bar).Notes(i_nextnote).BelongsToLastNote = True Then
 
                     Else
-                        SixthMax(2) = Á - 1
+                        SixthMax(2) = i_nextnote - 1
                         SixthSum -= GetSechzehntelDauer(Arrangement.Instruments(i_instrument).Bars(i_bar).ZählEinheit)
 
                         Exit For
                     End If
-                Next Á
+                Next i_nextnote
             End If
         End If
 
@@ -2359,28 +2355,28 @@ Module md_ixbera
     ''' </summary>
     Private Function Get_MIDI_Tonhöhe(ByVal Oktave As Integer, ByVal Tonnr As Integer, ByVal Vorzeichen As Integer) As Byte
         Dim Ton As Byte = CByte(60 + Oktave * 12)
-        Dim sston As Integer
+        Dim Halbtöne As Integer
 
-        If Tonnr = 1 Then sston = 0
-        If Tonnr = 2 Then sston = 2
-        If Tonnr = 3 Then sston = 4
-        If Tonnr = 4 Then sston = 5
-        If Tonnr = 5 Then sston = 7
-        If Tonnr = 6 Then sston = 9
-        If Tonnr = 7 Then sston = 11
+        If Tonnr = 1 Then Halbtöne = 0
+        If Tonnr = 2 Then Halbtöne = 2
+        If Tonnr = 3 Then Halbtöne = 4
+        If Tonnr = 4 Then Halbtöne = 5
+        If Tonnr = 5 Then Halbtöne = 7
+        If Tonnr = 6 Then Halbtöne = 9
+        If Tonnr = 7 Then Halbtöne = 11
 
 
         If Vorzeichen = 1 Then
-            sston += 1
+            Halbtöne += 1
         ElseIf Vorzeichen = 2 Then
-            sston -= 1
+            Halbtöne -= 1
         ElseIf Vorzeichen = 3 Then
-            sston += 2
+            Halbtöne += 2
         ElseIf Vorzeichen = 4 Then
-            sston -= 2
+            Halbtöne -= 2
 
         End If
-        Get_MIDI_Tonhöhe = CByte(Ton + sston)
+        Get_MIDI_Tonhöhe = CByte(Ton + Halbtöne)
     End Function
     ''' <summary>
     ''' Transposes a chord name's root and bass and keeps the type text. ".", ":" and "%" pass
