@@ -49,8 +49,6 @@ Public Class ctl_eingabefeld
         ' Add calls, not the index.
         Dim TaktArten(13) As ToolStripItem
 
-        Dim Taktart11 As ToolStripSeparator
-
         Dim i As Integer = 0
 
         For i = 0 To subs.Length - 1
@@ -134,9 +132,7 @@ Public Class ctl_eingabefeld
             End With
 
 
-            Taktart11 = New ToolStripSeparator
-
-            TaktArten(11) = Taktart11
+            TaktArten(11) = New ToolStripSeparator
 
             TaktArten(12) = New ToolStripMenuItem
             With TaktArten(12)

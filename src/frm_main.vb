@@ -334,13 +334,13 @@ Fehler: 'Error occured - continue with the next statement
         Dim Letzter As String
         Dim akt As Integer
         Dim AktColor As Drawing.Color = Color.DarkGray
-        Dim xa1, xa2 As Integer
+        Dim i_substyle As Integer
 
         Letzter = LCase(TaktFelder(IndexBegin).lbl_substyle.Text)
         'Start with the substyle this bar is belongin to
-        For xa2 = 0 To Styles(AktuellerStyleIndex).Instruments(0).SubStyles.Length - 1
-            If LCase(TaktFelder(IndexBegin).lbl_substyle.Text) = LCase(Styles(AktuellerStyleIndex).Instruments(0).SubStyles(xa2).Name) Then
-                AktColor = StyleFarben(xa2)
+        For i_substyle = 0 To Styles(AktuellerStyleIndex).Instruments(0).SubStyles.Length - 1
+            If LCase(TaktFelder(IndexBegin).lbl_substyle.Text) = LCase(Styles(AktuellerStyleIndex).Instruments(0).SubStyles(i_substyle).Name) Then
+                AktColor = StyleFarben(i_substyle)
                 Exit For
             End If
         Next
@@ -356,9 +356,9 @@ Fehler: 'Error occured - continue with the next statement
                 End If
             Else
                 Letzter = LCase(TaktFelder(akt).lbl_substyle.Text)
-                For xa1 = 0 To Styles(AktuellerStyleIndex).Instruments(0).SubStyles.Length - 1
-                    If LCase(Letzter) = LCase(Styles(AktuellerStyleIndex).Instruments(0).SubStyles(xa1).Name) Then
-                        AktColor = StyleFarben(xa1)
+                For i_substyle = 0 To Styles(AktuellerStyleIndex).Instruments(0).SubStyles.Length - 1
+                    If LCase(Letzter) = LCase(Styles(AktuellerStyleIndex).Instruments(0).SubStyles(i_substyle).Name) Then
+                        AktColor = StyleFarben(i_substyle)
                         Exit For
                     End If
                 Next
@@ -408,23 +408,23 @@ Fehler: 'Error occured - continue with the next statement
     End Sub
 
     Public Sub DeleteBar(ByVal BarNr As Integer)
-        Dim xa1 As Integer
+        Dim index As Integer
         If TaktFelder.Length = 1 Then
             TaktFelder(0).txt_chord.Text = ""
             TaktFelder(0).lbl_substyle.Text = ""
             Update_Substyle_Colors(0)
             Exit Sub
         End If
-        For xa1 = BarNr - 1 To TaktFelder.Length - 2
-            TaktFelder(xa1).txt_chord.Text = TaktFelder(xa1 + 1).txt_chord.Text
-            If TaktFelder(xa1 + 1).lbl_substyle.Text <> "" Then TaktFelder(xa1).lbl_substyle.Text = TaktFelder(xa1 + 1).lbl_substyle.Text
-            If TaktFelder(xa1 + 1).lbl_ta1.Text <> "" Then
-                TaktFelder(xa1).lbl_ta1.Text = TaktFelder(xa1 + 1).lbl_ta1.Text
-                TaktFelder(xa1).lbl_ta2.Text = TaktFelder(xa1 + 1).lbl_ta2.Text
+        For index = BarNr - 1 To TaktFelder.Length - 2
+            TaktFelder(index).txt_chord.Text = TaktFelder(index + 1).txt_chord.Text
+            If TaktFelder(index + 1).lbl_substyle.Text <> "" Then TaktFelder(index).lbl_substyle.Text = TaktFelder(index + 1).lbl_substyle.Text
+            If TaktFelder(index + 1).lbl_ta1.Text <> "" Then
+                TaktFelder(index).lbl_ta1.Text = TaktFelder(index + 1).lbl_ta1.Text
+                TaktFelder(index).lbl_ta2.Text = TaktFelder(index + 1).lbl_ta2.Text
             End If
-            TaktFelder(xa1).lbl_barnr.Text = (xa1 + 1).ToString
-            TaktFelder(xa1).UpdateTaktArt()
-        Next xa1
+            TaktFelder(index).lbl_barnr.Text = (index + 1).ToString
+            TaktFelder(index).UpdateTaktArt()
+        Next index
 
         pnl_main.Controls.Remove(TaktFelder(TaktFelder.Length - 1))
 
@@ -513,21 +513,21 @@ Fehler: 'Error occured - continue with the next statement
 
 
         lbl_anzahlstyles.Text = Styles.Length.ToString
-        For Each xa1 As Style_Info In Styles
-            cbo_styles.Items.Add(xa1.Name)
+        For Each Style As Style_Info In Styles
+            cbo_styles.Items.Add(Style.Name)
         Next
         cbo_styles.SelectedIndex = 0
         UpdateBars()
 
         'Nop length and reinit takte
-        For Each xa2 As ctl_eingabefeld In TaktFelder
-            xa2.lbl_substyle.Text = ""
-            xa2.txt_chord.Text = ""
-            xa2.lbl_ta1.Text = ""
-            xa2.lbl_ta2.Text = ""
-            xa2.Taktart = ""
-            xa2.UpdateTaktArt()
-        Next xa2
+        For Each Taktfeld As ctl_eingabefeld In TaktFelder
+            Taktfeld.lbl_substyle.Text = ""
+            Taktfeld.txt_chord.Text = ""
+            Taktfeld.lbl_ta1.Text = ""
+            Taktfeld.lbl_ta2.Text = ""
+            Taktfeld.Taktart = ""
+            Taktfeld.UpdateTaktArt()
+        Next Taktfeld
         TaktFelder(0).lbl_ta1.Text = "4"
         TaktFelder(0).lbl_ta2.Text = "4"
         TaktFelder(0).Taktart = "4/4"
@@ -595,7 +595,7 @@ Fehler: 'Error occured - continue with the next statement
                 End If
 
                 Dim StyleWasAltered As Boolean = False
-                Dim xa2 As Integer
+                Dim index As Integer
                 Dim Datei2 As StreamReader = File.OpenText(My.Application.CommandLineArgs(0).Trim)
                 Dim Werte2() As String = Datei2.ReadLine.Split("|")
                 Dim TaktNr As Integer = -1
@@ -612,17 +612,16 @@ Fehler: 'Error occured - continue with the next statement
                 cbo_styles.SelectedItem = Werte2(5)
                 lst_repeats.Items.Clear()
                 UpdateBars()
-                Dim iref As String
+                Dim Repeat As String
                 Do
-                    iref = Datei2.ReadLine
-                    If iref <> "#" Then
-                        lst_repeats.Items.Add(iref)
+                    Repeat = Datei2.ReadLine
+                    If Repeat <> "#" Then
+                        lst_repeats.Items.Add(Repeat)
                     End If
-                Loop Until iref = "#"
+                Loop Until Repeat = "#"
 
                 Do
-                    Dim imu As String = Datei2.ReadLine
-                    Werte2 = imu.Split("|")
+                    Werte2 = Datei2.ReadLine.Split("|")
                     If Werte2.Length > 1 Then
                         TaktNr += 1
                         TaktFelder(TaktNr).TaktNr = (TaktNr + 1).ToString
@@ -646,8 +645,7 @@ Fehler: 'Error occured - continue with the next statement
                 Loop Until Werte2(0) = "*"
 
                 'Transponieren info
-                Dim imu2 As String = Datei2.ReadLine
-                Werte2 = imu2.Split("/")
+                Werte2 = Datei2.ReadLine.Split("/")
                 Transponieren.InputKey = Val(Werte2(0))
                 Transponieren.OutputKey = Val(Werte2(1))
                 Transponieren.PlaybackKey = Val(Werte2(2))
@@ -656,8 +654,7 @@ Fehler: 'Error occured - continue with the next statement
                 Do
                     TaktNr += 1
                     ReDim Preserve InsRender(TaktNr)
-                    Dim imu3 As String = Datei2.ReadLine
-                    Werte2 = imu3.Split("|")
+                    Werte2 = Datei2.ReadLine.Split("|")
                     InsRender(TaktNr).ID = Val(Werte2(0))
                     InsRender(TaktNr).Name = Werte2(1)
                     InsRender(TaktNr).Volume = Werte2(2)
@@ -670,9 +667,9 @@ Fehler: 'Error occured - continue with the next statement
                 Datei2.Close()
 
                 'Aktualisiere Substyles
-                For xa2 = 0 To TaktFelder.Length - 1
-                    If TaktFelder(xa2).lbl_substyle.Text <> "" Then
-                        Update_Substyle_Colors(xa2)
+                For index = 0 To TaktFelder.Length - 1
+                    If TaktFelder(index).lbl_substyle.Text <> "" Then
+                        Update_Substyle_Colors(index)
                     End If
                 Next
 
@@ -680,15 +677,15 @@ Fehler: 'Error occured - continue with the next statement
                 Akt_Dateipfad = My.Application.CommandLineArgs(0)
                 Me.Text = TitleDefault & " - " & Akt_Dateiname
                 'Load midi settings (Instrument sound and volume
-                For xa2 = 0 To InsRender.Length - 1
-                    If frm_stylemanager.grd_s2(xa2).Value.ToString.ToLower = "drums" Or frm_stylemanager.grd_s2(xa2).Value.ToString.ToLower = "drum" Then Continue For
-                    frm_stylemanager.grd_s2(xa2).Value = frm_stylemanager.grd_s2(xa2).Items(InsRender(xa2).ID)
-                Next xa2
+                For index = 0 To InsRender.Length - 1
+                    If frm_stylemanager.grd_s2(index).Value.ToString.ToLower = "drums" Or frm_stylemanager.grd_s2(index).Value.ToString.ToLower = "drum" Then Continue For
+                    frm_stylemanager.grd_s2(index).Value = frm_stylemanager.grd_s2(index).Items(InsRender(index).ID)
+                Next index
 
                 'do volume
                 frm_stylemanager.ResetMixer()
-                For xa2 = 0 To InsRender.Length - 1
-                    frm_stylemanager.tbr_volume(xa2).Value = InsRender(xa2).Volume
+                For index = 0 To InsRender.Length - 1
+                    frm_stylemanager.tbr_volume(index).Value = InsRender(index).Volume
                 Next
                 SaveChanges = False
 
@@ -733,10 +730,10 @@ Fehler: 'Error occured - continue with the next statement
     End Sub
 
     Public Sub UpdateSubstylesBar(ByVal BarIndex As Integer)
-        Dim xa3 As SubStyle_Info
+        Dim SubStyle As SubStyle_Info
         TaktFelder(BarIndex).SubStyles.Clear()
-        For Each xa3 In Styles(AktuellerStyleIndex).Instruments(0).SubStyles
-            TaktFelder(BarIndex).SubStyles.Add(xa3.Name)
+        For Each SubStyle In Styles(AktuellerStyleIndex).Instruments(0).SubStyles
+            TaktFelder(BarIndex).SubStyles.Add(SubStyle.Name)
         Next
     End Sub
 
@@ -808,8 +805,8 @@ Fehler: 'Error occured - continue with the next statement
 
     Private Function Supports34() As Boolean
         Supports34 = False
-        For Each xa2 As BarStyle_Info In Styles(AktuellerStyleIndex).Instruments(0).SubStyles(0).BarStyles
-            If xa2.Time = "3/4" Then
+        For Each BarStyle As BarStyle_Info In Styles(AktuellerStyleIndex).Instruments(0).SubStyles(0).BarStyles
+            If BarStyle.Time = "3/4" Then
                 Supports34 = True
                 Exit For
             End If
@@ -820,7 +817,7 @@ Fehler: 'Error occured - continue with the next statement
             MsgBox(Ü(29), MsgBoxStyle.Information)
             Return ""
         End If
-        Dim Supports_3_4 As Boolean = False
+        Dim SubStyleFound As Boolean = False
         Dim LastFilledBar As Integer = -1
         Dim index As Integer
         For index = TaktFelder.Length - 1 To 0 Step -1
@@ -836,33 +833,32 @@ Fehler: 'Error occured - continue with the next statement
 
         'Check for correct substyle names
         For index = 0 To LastFilledBar  'substyle-names
-            Dim xa1 As Integer, xa2 As Integer
+            Dim i_instrument As Integer, i_substyle As Integer
             If TaktFelder(index).lbl_substyle.Text = "" Then Continue For
-            For xa1 = 0 To Styles(AktuellerStyleIndex).Instruments.Length - 1
-                xa2 = 0
-                Supports_3_4 = False
-                For xa2 = 0 To Styles(AktuellerStyleIndex).Instruments(xa1).SubStyles.Length - 1
-                    If Styles(AktuellerStyleIndex).Instruments(xa1).SubStyles(xa2).Name = TaktFelder(index).lbl_substyle.Text Then
-                        Supports_3_4 = True
+            For i_instrument = 0 To Styles(AktuellerStyleIndex).Instruments.Length - 1
+                SubStyleFound = False
+                For i_substyle = 0 To Styles(AktuellerStyleIndex).Instruments(i_instrument).SubStyles.Length - 1
+                    If Styles(AktuellerStyleIndex).Instruments(i_instrument).SubStyles(i_substyle).Name = TaktFelder(index).lbl_substyle.Text Then
+                        SubStyleFound = True
                     End If
                 Next
-                If Supports_3_4 = False Then
+                If SubStyleFound = False Then
                     MsgBox(Ü(86) & (index + 1).ToString)
                     Return "" 'Error - no file created
                 End If
 
-            Next xa1
+            Next i_instrument
         Next index
 
         'Setting time information as string
-        Dim xa1b2 As ctl_eingabefeld
-        For Each xa1b2 In TaktFelder
-            If xa1b2.lbl_ta1.Text = "" Then
-                xa1b2.Taktart = ""
+        Dim Taktfeld As ctl_eingabefeld
+        For Each Taktfeld In TaktFelder
+            If Taktfeld.lbl_ta1.Text = "" Then
+                Taktfeld.Taktart = ""
             Else
-                xa1b2.Taktart = xa1b2.lbl_ta1.Text & "/" & xa1b2.lbl_ta2.Text
+                Taktfeld.Taktart = Taktfeld.lbl_ta1.Text & "/" & Taktfeld.lbl_ta2.Text
             End If
-        Next xa1b2
+        Next Taktfeld
 
         'Create new Array with bars and chords as format for mid-creation
         Dim NeueTakte() As Integer
@@ -882,11 +878,11 @@ Fehler: 'Error occured - continue with the next statement
             For Each ref As String In Einzelchords
                 ref.Trim()
                 If ref = "." Or ref = ":" Or ref = "%" Then Continue For
-                Dim test2() As md_ixbera.Ton_Info = md_ixbera.Akkord_Töne(ref)
+                Dim Töne() As md_ixbera.Ton_Info = md_ixbera.Akkord_Töne(ref)
                 If ref = "" Then
                     MsgBox(Ü(31) & (index + 1).ToString & ")", MsgBoxStyle.Information)
                     Return "" 'Error - no file created
-                ElseIf test2.Length = 1 Then
+                ElseIf Töne.Length = 1 Then
                     MsgBox(Ü(32) & ref & " (" & Ü(33) & ": " & (index + 1).ToString & ")", MsgBoxStyle.Information)
                     Return ""
                 End If
@@ -1005,12 +1001,12 @@ Fehler: 'Error occured - continue with the next statement
         Dim BarTo As Integer
         Dim Count2 As Integer
         Dim Count3 As Integer
-        Dim lrr As Integer
+        Dim BarNr As Integer
         Dim chinfo As md_ixbera.ChordInfo
-        For Each xa1 As Object In lst_repeats.Items
-            BarFrom = Val(Mid(xa1, 1, InStr(xa1, "-") - 1))
-            BarTo = Val(Mid(xa1, InStr(xa1, "-") + 1))
-            count = Val(Mid(xa1, InStr(xa1, ":") + 1))
+        For Each Repeat As Object In lst_repeats.Items
+            BarFrom = Val(Mid(Repeat, 1, InStr(Repeat, "-") - 1))
+            BarTo = Val(Mid(Repeat, InStr(Repeat, "-") + 1))
+            count = Val(Mid(Repeat, InStr(Repeat, ":") + 1))
 
             If DEMOVERSION Then
                 BarFrom = 1
@@ -1023,7 +1019,7 @@ Fehler: 'Error occured - continue with the next statement
             End If
 
             If BarFrom > BarTo Or BarFrom < 1 Or BarTo < 1 Or BarFrom > LastFilledBar + 1 Or BarTo > LastFilledBar + 1 Or count < 1 Then
-                MsgBox(Ü(37) & xa1.ToString & ")", MsgBoxStyle.Information)
+                MsgBox(Ü(37) & Repeat.ToString & ")", MsgBoxStyle.Information)
                 Return ""
             End If
             Count2 = 0 'Anzahl wiederholungen
@@ -1081,12 +1077,12 @@ Fehler: 'Error occured - continue with the next statement
                     If TaktFelder(Count3 - 1).lbl_substyle.Text <> "" Then
                         LastSubstyle = TaktFelder(Count3 - 1).lbl_substyle.Text
                     Else
-                        For lrr = Count3 To 1 Step -1
-                            If TaktFelder(lrr - 1).lbl_substyle.Text <> "" Then
-                                LastSubstyle = TaktFelder(lrr - 1).lbl_substyle.Text
+                        For BarNr = Count3 To 1 Step -1
+                            If TaktFelder(BarNr - 1).lbl_substyle.Text <> "" Then
+                                LastSubstyle = TaktFelder(BarNr - 1).lbl_substyle.Text
                                 Exit For
                             End If
-                        Next lrr
+                        Next BarNr
                     End If
 
                     For count = 0 To NeueTakte2.Instruments.Length - 1
@@ -1137,7 +1133,7 @@ Fehler: 'Error occured - continue with the next statement
                 Next Count3
             Next Count2
             If DEMOVERSION Then Exit For
-        Next xa1
+        Next Repeat
 
         If RepeatsWereEmpty Then 'Repeat-liste löschen wenn leer war und hinzugefügt wurde
             lst_repeats.Items.Clear()
@@ -1146,13 +1142,13 @@ Fehler: 'Error occured - continue with the next statement
         For count = 0 To NeueTakte2.Bars.Length - 1
             For Count2 = 0 To NeueTakte2.Bars(count).Chords.Length - 1
                 'Transpose chords
-                Dim Dat As String = md_ixbera.TransposeChord(NeueTakte2.Bars(count).Chords(Count2).FullChordName, Transponieren.InputKey, Transponieren.PlaybackKey)
-                If Dat = "" Then
+                Dim TransposedChord As String = md_ixbera.TransposeChord(NeueTakte2.Bars(count).Chords(Count2).FullChordName, Transponieren.InputKey, Transponieren.PlaybackKey)
+                If TransposedChord = "" Then
                     'Fehlermeldung - Akkord unbekannt
                     MsgBox(Ü(84) & NeueTakte2.Bars(count).Chords(Count2).FullChordName & Ü(82) & (count + 1).ToString & Ü(83))
                     Return ""
                 Else
-                    NeueTakte2.Bars(count).Chords(Count2).FullChordName = Dat
+                    NeueTakte2.Bars(count).Chords(Count2).FullChordName = TransposedChord
                 End If
             Next
         Next
@@ -1180,8 +1176,7 @@ Fehler: 'Error occured - continue with the next statement
             MsgBox(Mid(Ü(37), 1, Len(Ü(37)) - 1))
             Exit Sub
         End If
-        Dim UniString As String = txt_from.Text & " - " & txt_to.Text & Ü(40) & txt_times.Text
-        lst_repeats.Items.Add(UniString)
+        lst_repeats.Items.Add(txt_from.Text & " - " & txt_to.Text & Ü(40) & txt_times.Text)
 
         txt_from.Text = ""
         txt_to.Text = ""
@@ -1247,7 +1242,7 @@ Fehler: 'Error occured - continue with the next statement
 
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim StyleWasAltered As Boolean = False
-            Dim xa2 As Integer
+            Dim index As Integer
             Dim Datei2 As StreamReader = File.OpenText(OpenFileDialog1.FileName)
             Dim Werte2() As String = Datei2.ReadLine.Split("|")
             Dim TaktNr As Integer = -1
@@ -1264,17 +1259,16 @@ Fehler: 'Error occured - continue with the next statement
             cbo_styles.SelectedItem = Werte2(5)
             lst_repeats.Items.Clear()
             UpdateBars()
-            Dim iref As String
+            Dim Repeat As String
             Do
-                iref = Datei2.ReadLine
-                If iref <> "#" Then
-                    lst_repeats.Items.Add(iref)
+                Repeat = Datei2.ReadLine
+                If Repeat <> "#" Then
+                    lst_repeats.Items.Add(Repeat)
                 End If
-            Loop Until iref = "#"
+            Loop Until Repeat = "#"
 
             Do
-                Dim imu As String = Datei2.ReadLine
-                Werte2 = imu.Split("|")
+                Werte2 = Datei2.ReadLine.Split("|")
                 If Werte2.Length > 1 Then
                     TaktNr += 1
                     TaktFelder(TaktNr).TaktNr = (TaktNr + 1).ToString
@@ -1298,8 +1292,7 @@ Fehler: 'Error occured - continue with the next statement
             Loop Until Werte2(0) = "*"
 
             'Transponieren info
-            Dim imu2 As String = Datei2.ReadLine
-            Werte2 = imu2.Split("/")
+            Werte2 = Datei2.ReadLine.Split("/")
             Transponieren.InputKey = Val(Werte2(0))
             Transponieren.OutputKey = Val(Werte2(1))
             Transponieren.PlaybackKey = Val(Werte2(2))
@@ -1308,8 +1301,7 @@ Fehler: 'Error occured - continue with the next statement
             Do
                 TaktNr += 1
                 ReDim Preserve InsRender(TaktNr)
-                Dim imu3 As String = Datei2.ReadLine
-                Werte2 = imu3.Split("|")
+                Werte2 = Datei2.ReadLine.Split("|")
                 InsRender(TaktNr).ID = Val(Werte2(0))
                 InsRender(TaktNr).Name = Werte2(1)
                 InsRender(TaktNr).Volume = Werte2(2)
@@ -1322,9 +1314,9 @@ Fehler: 'Error occured - continue with the next statement
             Datei2.Close()
 
             'Aktualisiere Substyles
-            For xa2 = 0 To TaktFelder.Length - 1
-                If TaktFelder(xa2).lbl_substyle.Text <> "" Then
-                    Update_Substyle_Colors(xa2)
+            For index = 0 To TaktFelder.Length - 1
+                If TaktFelder(index).lbl_substyle.Text <> "" Then
+                    Update_Substyle_Colors(index)
                 End If
             Next
 
@@ -1332,15 +1324,15 @@ Fehler: 'Error occured - continue with the next statement
             Akt_Dateipfad = OpenFileDialog1.FileName
             Me.Text = TitleDefault & " - " & Akt_Dateiname
             'Load midi settings (Instrument sound and volume
-            For xa2 = 0 To InsRender.Length - 1
-                If frm_stylemanager.grd_s2(xa2).Value.ToString.ToLower = "drums" Or frm_stylemanager.grd_s2(xa2).Value.ToString.ToLower = "drum" Then Continue For
-                frm_stylemanager.grd_s2(xa2).Value = frm_stylemanager.grd_s2(xa2).Items(InsRender(xa2).ID)
-            Next xa2
+            For index = 0 To InsRender.Length - 1
+                If frm_stylemanager.grd_s2(index).Value.ToString.ToLower = "drums" Or frm_stylemanager.grd_s2(index).Value.ToString.ToLower = "drum" Then Continue For
+                frm_stylemanager.grd_s2(index).Value = frm_stylemanager.grd_s2(index).Items(InsRender(index).ID)
+            Next index
 
             'do volume
             frm_stylemanager.ResetMixer()
-            For xa2 = 0 To InsRender.Length - 1
-                frm_stylemanager.tbr_volume(xa2).Value = InsRender(xa2).Volume
+            For index = 0 To InsRender.Length - 1
+                frm_stylemanager.tbr_volume(index).Value = InsRender(index).Volume
             Next
             SaveChanges = False
         End If
@@ -1358,19 +1350,19 @@ Fehler:
             Dim Änderung As String 'Ob Takt angepasst werden soll oder nicht
             str = txt_name.Text & "|" & chk_precount.Checked.ToString & "|" & chk_swing.Checked.ToString & "|" & txt_tempo.Text & "|" & TaktFelder.Length.ToString & "|" & cbo_styles.SelectedItem.ToString
             DateiW.WriteLine(str)
-            For Each xa1 As Object In lst_repeats.Items
-                DateiW.WriteLine(xa1.ToString)
+            For Each Repeat As Object In lst_repeats.Items
+                DateiW.WriteLine(Repeat.ToString)
             Next
             DateiW.WriteLine("#")
-            For Each xa2 As ctl_eingabefeld In TaktFelder
-                If xa2.lbl_ta1.Text = "" Then
+            For Each Taktfeld As ctl_eingabefeld In TaktFelder
+                If Taktfeld.lbl_ta1.Text = "" Then
                     Änderung = ""
                 Else
-                    Änderung = xa2.lbl_ta1.Text & "/" & xa2.lbl_ta2.Text
+                    Änderung = Taktfeld.lbl_ta1.Text & "/" & Taktfeld.lbl_ta2.Text
                 End If
-                str = xa2.txt_chord.Text & "|" & Änderung & "|" & xa2.lbl_substyle.Text
+                str = Taktfeld.txt_chord.Text & "|" & Änderung & "|" & Taktfeld.lbl_substyle.Text
                 DateiW.WriteLine(str)
-            Next xa2
+            Next Taktfeld
 
             DateiW.WriteLine("*")
             DateiW.WriteLine(Transponieren.InputKey.ToString & "/" & Transponieren.OutputKey.ToString & "/" & Transponieren.PlaybackKey.ToString)
@@ -1394,19 +1386,19 @@ Fehler:
         Dim Änderung As String 'Ob Takt angepasst werden soll oder nicht
         str = txt_name.Text & "|" & chk_precount.Checked.ToString & "|" & chk_swing.Checked.ToString & "|" & txt_tempo.Text & "|" & TaktFelder.Length.ToString & "|" & cbo_styles.SelectedItem.ToString
         DateiW.WriteLine(str)
-        For Each xa1 As Object In lst_repeats.Items
-            DateiW.WriteLine(xa1.ToString)
+        For Each Repeat As Object In lst_repeats.Items
+            DateiW.WriteLine(Repeat.ToString)
         Next
         DateiW.WriteLine("#")
-        For Each xa2 As ctl_eingabefeld In TaktFelder
-            If xa2.lbl_ta1.Text = "" Then
+        For Each Taktfeld As ctl_eingabefeld In TaktFelder
+            If Taktfeld.lbl_ta1.Text = "" Then
                 Änderung = ""
             Else
-                Änderung = xa2.lbl_ta1.Text & "/" & xa2.lbl_ta2.Text
+                Änderung = Taktfeld.lbl_ta1.Text & "/" & Taktfeld.lbl_ta2.Text
             End If
-            str = xa2.txt_chord.Text & "|" & Änderung & "|" & xa2.lbl_substyle.Text
+            str = Taktfeld.txt_chord.Text & "|" & Änderung & "|" & Taktfeld.lbl_substyle.Text
             DateiW.WriteLine(str)
-        Next xa2
+        Next Taktfeld
 
         DateiW.WriteLine("*")
         DateiW.WriteLine(Transponieren.InputKey.ToString & "/" & Transponieren.OutputKey.ToString & "/" & Transponieren.PlaybackKey.ToString)
@@ -1445,14 +1437,14 @@ Fehler:
         Transponieren = Nothing
 
         'Nop length and reinit takte
-        For Each xa2 As ctl_eingabefeld In TaktFelder
-            xa2.lbl_substyle.Text = ""
-            xa2.txt_chord.Text = ""
-            xa2.lbl_ta1.Text = ""
-            xa2.lbl_ta2.Text = ""
-            xa2.Taktart = ""
-            xa2.UpdateTaktArt()
-        Next xa2
+        For Each Taktfeld As ctl_eingabefeld In TaktFelder
+            Taktfeld.lbl_substyle.Text = ""
+            Taktfeld.txt_chord.Text = ""
+            Taktfeld.lbl_ta1.Text = ""
+            Taktfeld.lbl_ta2.Text = ""
+            Taktfeld.Taktart = ""
+            Taktfeld.UpdateTaktArt()
+        Next Taktfeld
         TaktFelder(0).lbl_ta1.Text = "4"
         TaktFelder(0).lbl_ta2.Text = "4"
         TaktFelder(0).Taktart = "4/4"
@@ -1516,10 +1508,10 @@ Fehler:
     End Sub
 
     Private Sub ToolStripButton3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_savemidi.Click
-        Dim xa1 As String
+        Dim MidiDatei As String
 
-        xa1 = PrePareMIDI(False)
-        If xa1 <> "" Then
+        MidiDatei = PrePareMIDI(False)
+        If MidiDatei <> "" Then
             If SaveFileDialog2.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If File.Exists(SaveFileDialog2.FileName) Then
                     Try
@@ -1529,7 +1521,7 @@ Fehler:
                     End Try
                 End If
                 Try
-                    File.Copy(xa1, SaveFileDialog2.FileName)
+                    File.Copy(MidiDatei, SaveFileDialog2.FileName)
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
                 End Try
@@ -1548,24 +1540,24 @@ Fehler:
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_down.Click
         If lst_repeats.SelectedIndex = lst_repeats.Items.Count - 1 Or lst_repeats.SelectedIndex = -1 Then Exit Sub
-        Dim XArg As String
-        Dim XArg2 As Integer
-        XArg = lst_repeats.SelectedItem.ToString
-        XArg2 = lst_repeats.SelectedIndex
+        Dim Repeat As String
+        Dim RepeatIndex As Integer
+        Repeat = lst_repeats.SelectedItem.ToString
+        RepeatIndex = lst_repeats.SelectedIndex
         lst_repeats.Items.RemoveAt(lst_repeats.SelectedIndex)
-        lst_repeats.Items.Insert(XArg2 + 1, XArg)
-        lst_repeats.SelectedIndex = XArg2 + 1
+        lst_repeats.Items.Insert(RepeatIndex + 1, Repeat)
+        lst_repeats.SelectedIndex = RepeatIndex + 1
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_up.Click
         If lst_repeats.SelectedIndex <= 0 Then Exit Sub
-        Dim XArg As String
-        Dim XArg2 As Integer
-        XArg = lst_repeats.SelectedItem.ToString
-        XArg2 = lst_repeats.SelectedIndex
+        Dim Repeat As String
+        Dim RepeatIndex As Integer
+        Repeat = lst_repeats.SelectedItem.ToString
+        RepeatIndex = lst_repeats.SelectedIndex
         lst_repeats.Items.RemoveAt(lst_repeats.SelectedIndex)
-        lst_repeats.Items.Insert(XArg2 - 1, XArg)
-        lst_repeats.SelectedIndex = XArg2 - 1
+        lst_repeats.Items.Insert(RepeatIndex - 1, Repeat)
+        lst_repeats.SelectedIndex = RepeatIndex - 1
     End Sub
 
     Private Sub btn_us_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_us.Click
@@ -1683,13 +1675,13 @@ Fehler:
             .Label2.Text = Ü(70)
             .Label5.Text = Ü(70)
             .Label4.Text = Ü(70)
-            Dim Arrx() As String = Ü(71).Split("*")
+            Dim Tonarten() As String = Ü(71).Split("*")
             .cbo_source.Items.Clear()
-            .cbo_source.Items.AddRange(Arrx)
+            .cbo_source.Items.AddRange(Tonarten)
             .cbo_chords.Items.Clear()
-            .cbo_chords.Items.AddRange(Arrx)
+            .cbo_chords.Items.AddRange(Tonarten)
             .cbo_playback.Items.Clear()
-            .cbo_playback.Items.AddRange(Arrx)
+            .cbo_playback.Items.AddRange(Tonarten)
 
             .GroupBox1.Text = Ü(79)
             .GroupBox2.Text = Ü(80)
